@@ -1,0 +1,57 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuPrint As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PanelDrawContextMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ClearCheckBoxesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PanelContextRedraw As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFunctionRedraw As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPrintPreview As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PrintPreviewDialog1 As System.Windows.Forms.PrintPreviewDialog
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents PageSetupDialog1 As System.Windows.Forms.PageSetupDialog
+    Friend WithEvents mnuPageSetup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PrintToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PrintPreviewToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents HelpToolStripButton As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnuAbout As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents QuickHelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents List2 As System.Windows.Forms.ListBox
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Use1ClickToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Use2ClicksToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatusLabelError As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents DefaultRangeButton As System.Windows.Forms.Button
+    Friend WithEvents SameXYscaleButton As System.Windows.Forms.Button
+    Friend WithEvents CentreAxesButton As System.Windows.Forms.Button
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents ParametricRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents PolarRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents CartesianRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents fLabel1 As System.Windows.Forms.Label
+    Friend WithEvents EditFunctionTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents fLabel2 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents DomainMax As System.Windows.Forms.TextBox
+    Friend WithEvents DomainMin As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents RangeMax As System.Windows.Forms.TextBox
+    Friend WithEvents RangeMin As System.Windows.Forms.TextBox
+    Friend WithEvents ColorPicker As System.Windows.Forms.ComboBox
+    Friend WithEvents PanelLineColor As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Var1 As System.Windows.Forms.TextBox
+    Friend WithEvents DiscardButton As System.Windows.Forms.Button
+    Friend WithEvents SaveButton As System.Windows.Forms.Button
+    Friend WithEvents Var3value As System.Windows.Forms.TextBox
+    Friend WithEvents Var2value As System.Windows.Forms.TextBox
+End Class
