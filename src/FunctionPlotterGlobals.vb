@@ -15,6 +15,13 @@ Module FunctionPlotterGlobals
 
     Public PreviousNumItemsChecked As Integer = 0
 
+    'Registration
+    Public MaxCount As Integer = 10
+    Public MsgBoxTitle As String = "Function Plotter"
+    Public quitProgram As Boolean = False
+    Public RegistrationSuccessfull As Boolean = False
+    Public Evaluation As Boolean = False
+
     Public Msg As String = Nothing
     Public SelectedFunction As String = String.Empty
 

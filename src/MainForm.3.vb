@@ -131,6 +131,7 @@ Partial Public Class MainForm
 
 
             DrawGridCheckBox.Checked = DrawGridLines
+            SameXYscale = (GetIniString("SameXYscale=", IniFileName) = "True")
 
             OneClick = GetIniString("FunctionSelectMode=", IniFileName)
             ' Only "1" selects one-click mode. Any other value selects two-click mode.

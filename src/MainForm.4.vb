@@ -36,6 +36,7 @@ Partial Public Class MainForm
             SaveFileofFunctions()
         End If
         List1.Items.Clear()
+        List2.Items.Clear()
     End Sub
 
     Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpen.Click

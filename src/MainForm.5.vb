@@ -337,6 +337,7 @@ Partial Public Class MainForm
             ' With nothing selected the index is -1, and RemoveAt throws. The Catch then shows the
             ' hint message.
             List1.Items.RemoveAt(ItemIndex)
+            List2.Items.RemoveAt(ItemIndex)
 
             SavedFunctions = False
 

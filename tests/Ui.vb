@@ -1,0 +1,81 @@
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs a test on its own STA thread against the program's default MainForm, the instance the
+''' program's modules use, and answers every modal dialog the test opens.
+''' </summary>
+Module Ui
+    Public ReadOnly Home As String = Environment.GetEnvironmentVariable("HOME")
+    Public ReadOnly AppFolder As String = Path.Combine(Home, "FunctionPlotter")
+    ''' <summary>Caption and message of each modal dialog answered, in order.</summary>
+    Public Dialogs As New List(Of String)
+
+    Function Main() As MainForm
+        Return Global.FunctionPlotter.My.MyProject.Forms.MainForm
+    End Function
+
+    ''' <summary>
+    ''' answer gets each modal dialog (a message box too) and closes it; by default it is cancelled.
+    ''' keepFiles False starts from a first run: no ini file and no functions file.
+    ''' </summary>
+    Sub Run(ByVal body As Action(Of MainForm), Optional ByVal answer As Action(Of Form) = Nothing, Optional ByVal keepFiles As Boolean = False)
+        If Not keepFiles AndAlso Directory.Exists(AppFolder) Then Directory.Delete(AppFolder, True)
+        Dialogs.Clear()
+        Dim failure As Exception = Nothing
+        Dim worker As New Thread(
+            Sub()
+                Dim timer As New Windows.Forms.Timer With {.Interval = 300}
+                AddHandler timer.Tick,
+                    Sub()
+                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                            If f.Modal AndAlso f.Visible Then
+                                Dim message = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                Dialogs.Add(f.Text & ": " & If(message Is Nothing, "", CStr(message.GetValue(f))))
+                                If answer Is Nothing Then f.DialogResult = DialogResult.Cancel Else answer(f)
+                            End If
+                        Next
+                    End Sub
+                timer.Start()
+                Try
+                    Dim form = Main()
+                    form.Show()
+                    Pump()
+                    body(form)
+                Catch ex As Exception
+                    failure = ex
+                Finally
+                    SavedFunctions = True
+                    Main().Close()
+                    Pump()
+                    timer.Dispose()
+                    Global.FunctionPlotter.My.MyProject.Forms.MainForm = Nothing
+                End Try
+            End Sub)
+        worker.SetApartmentState(ApartmentState.STA)
+        worker.Start()
+        Assert.True(worker.Join(120000), "the test did not finish in time")
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>Lets the form handle its pending events and paints.</summary>
+    Sub Pump()
+        For i As Integer = 1 To 10
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Next
+    End Sub
+
+    ''' <summary>Pixels of the drawing surface in exactly this colour.</summary>
+    Function CountPixels(ByVal colour As Color) As Integer
+        Dim count As Integer = 0
+        For x As Integer = 0 To bmpDrawingSurface.Width - 1 Step 2
+            For y As Integer = 0 To bmpDrawingSurface.Height - 1
+                If bmpDrawingSurface.GetPixel(x, y).ToArgb() = colour.ToArgb() Then count += 1
+            Next
+        Next
+        Return count
+    End Function
+End Module
