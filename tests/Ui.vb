@@ -71,11 +71,18 @@ Module Ui
     ''' <summary>Pixels of the drawing surface in exactly this colour.</summary>
     Function CountPixels(ByVal colour As Color) As Integer
         Dim count As Integer = 0
-        For x As Integer = 0 To bmpDrawingSurface.Width - 1 Step 2
+        For x As Integer = 0 To bmpDrawingSurface.Width - 1
             For y As Integer = 0 To bmpDrawingSurface.Height - 1
                 If bmpDrawingSurface.GetPixel(x, y).ToArgb() = colour.ToArgb() Then count += 1
             Next
         Next
         Return count
     End Function
+End Module
+
+Module Events
+    ''' <summary>Raises a control's event as a user's mouse would, through its protected On... method.</summary>
+    Sub Raise(ByVal target As Control, ByVal onMethod As String, ByVal e As EventArgs)
+        target.GetType().GetMethod(onMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, New Type() {e.GetType()}, Nothing).Invoke(target, New Object() {e})
+    End Sub
 End Module
