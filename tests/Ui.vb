@@ -60,6 +60,24 @@ Module Ui
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
+    ''' <summary>Answers a file dialog by typing the file name and pressing its Open or Save button.</summary>
+    Function ChooseFile(ByVal fileName As String) As Action(Of Form)
+        Return Sub(dialog)
+                   Dim all = Descendants(dialog)
+                   all.OfType(Of ComboBox)().First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                   all.OfType(Of Button)().First(Function(button) button.Text = "Open" OrElse button.Text = "Save").PerformClick()
+               End Sub
+    End Function
+
+    Function Descendants(ByVal parent As Control) As List(Of Control)
+        Dim all As New List(Of Control)
+        For Each child As Control In parent.Controls
+            all.Add(child)
+            all.AddRange(Descendants(child))
+        Next
+        Return all
+    End Function
+
     ''' <summary>Lets the form handle its pending events and paints.</summary>
     Sub Pump()
         For i As Integer = 1 To 10
@@ -81,6 +99,14 @@ Module Ui
 End Module
 
 Module Events
+    ''' <summary>Clicks a toolbar item with the mouse, so that the toolbar raises ItemClicked.</summary>
+    Sub Click(ByVal item As ToolStripItem)
+        Dim centre As New MouseEventArgs(MouseButtons.Left, 1, item.Bounds.X + item.Bounds.Width \ 2, item.Bounds.Y + item.Bounds.Height \ 2, 0)
+        Raise(item.Owner, "OnMouseMove", centre)
+        Raise(item.Owner, "OnMouseDown", centre)
+        Raise(item.Owner, "OnMouseUp", centre)
+    End Sub
+
     ''' <summary>Raises a control's event as a user's mouse would, through its protected On... method.</summary>
     Sub Raise(ByVal target As Control, ByVal onMethod As String, ByVal e As EventArgs)
         target.GetType().GetMethod(onMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, New Type() {e.GetType()}, Nothing).Invoke(target, New Object() {e})
