@@ -204,4 +204,134 @@ Public Class JobTests
             End Sub, ChooseFile(graph), keepFiles:=True)
     End Sub
 
+    <Fact>
+    Sub SettingsDialog_SwapsAReversedRangeClampsTheStepAndSavesOnOK()
+        Run(Sub(form)
+                form.mnuSettings.PerformClick()
+                Pump()
+                Assert.Equal("-5", form.DomainMin.Text)
+                Assert.Equal(1D, StepSizeValue)
+                Assert.Equal("-5", GetIniString("X-axisPlotRangeMin=", IniFileName))
+                Assert.Equal("Bisque", GraphBackColor.Name)
+            End Sub, Sub(dialog)
+                         Dim settings = DirectCast(dialog, SettingsForm)
+                         settings.XaxisPlotRange1TextBox.Text = "5"
+                         settings.XaxisPlotRange2Textbox.Text = "-5"
+                         settings.GraphStepSizeComboBox.Text = "5"
+                         settings.cboBgColor.SelectedItem = Color.Bisque
+                         settings.OKButton.PerformClick()
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Sub DataTable_TabulatesTheSelectedFunctionAndExports()
+        Dim rows As New List(Of String)
+        Run(Sub(form)
+                form.List1.SelectedIndex = 0
+                form.mnuTableTool.PerformClick()
+                Assert.Equal("Data table for: f(x) =sin(x)", form.mnuDataTable.Text)
+                form.mnuDataTable.PerformClick()
+                Pump()
+            End Sub, Sub(dialog)
+                         If TypeOf dialog IsNot TableForm2 Then
+                             dialog.DialogResult = DialogResult.OK
+                             Exit Sub
+                         End If
+                         Dim table = DirectCast(dialog, TableForm2)
+                         table.CalculateButton.PerformClick()
+                         For Each row As ListViewItem In table.XYListView.Items
+                             rows.Add(String.Join(" ", row.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(cell) cell.Text)))
+                         Next
+                         table.ClipboardExportButton.PerformClick()
+                         Try
+                             table.ExcelExportButton.PerformClick()
+                         Catch ex As ComponentModel.Win32Exception
+                         End Try
+                         table.CloseButton.PerformClick()
+                     End Sub)
+        Assert.Equal(102, rows.Count)
+        Assert.Equal("1. -5 0.96", rows(0))
+        Assert.Equal("101. 5.0 -0.96", rows(100).Trim)
+        Assert.Contains("Done exporting to clipboard.", Dialogs(1))
+        Assert.StartsWith("1., -5, 0.96" & vbCrLf & "2., -4.9, 0.98", File.ReadAllText(Path.Combine(Home, "FunctionPlotterData.csv")))
+    End Sub
+
+    <Fact>
+    Sub Print_PreviewsAndPrintsOnTheStandInPrinter()
+        Dim pdfFolder As String = Path.Combine(File.ReadAllLines("/etc/passwd").First(Function(line) line.StartsWith(Environment.UserName & ":")).Split(":"c)(5), "PDF")
+        Dim before As Integer = If(Directory.Exists(pdfFolder), Directory.GetFiles(pdfFolder).Length, 0)
+        Run(Sub(form)
+                form.mnuPageSetup.PerformClick()
+                Click(form.PrintToolStripButton)
+                Click(form.PrintPreviewToolStripButton)
+                Pump()
+            End Sub, Sub(dialog)
+                         If dialog.Text = "Print" Then
+                             Descendants(dialog).OfType(Of Button)().First(Function(button) button.Text = "OK").PerformClick()
+                         Else
+                             dialog.Close()
+                         End If
+                     End Sub)
+        Assert.Equal(3, Dialogs.Count)
+        Dim waited As Integer = 0
+        While waited < 30000 AndAlso (Not Directory.Exists(pdfFolder) OrElse Directory.GetFiles(pdfFolder).Length = before)
+            Threading.Thread.Sleep(500)
+            waited += 500
+        End While
+        Assert.True(Directory.GetFiles(pdfFolder).Length > before, String.Join(" | ", Dialogs))
+    End Sub
+
+    <Fact>
+    Sub Help_ShowsAboutQuickHelpAndTheGuide()
+        Dim help As String = ""
+        Run(Sub(form)
+                form.mnuAbout.PerformClick()
+                form.QuickHelpToolStripMenuItem.PerformClick()
+                form.HelpToolStripMenuItem.PerformClick()
+                Pump()
+            End Sub, Sub(dialog)
+                         If TypeOf dialog Is QuickHelpForm Then help = DirectCast(dialog, QuickHelpForm).HelpTextBox.Text
+                         dialog.Close()
+                     End Sub)
+        Assert.Equal("About Function Plotter: ", Dialogs(0))
+        Assert.Equal("Function Plotter Quick Help: ", Dialogs(1))
+        Assert.Equal("Function Plotter: FunctionPlotter.pdf not found.", Dialogs(2))
+        Assert.Contains("x(t) = 3*cos(t)", help)
+        Assert.True(File.Exists(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "FunctionPlotter.pdf")))
+    End Sub
+
+    <Fact>
+    Sub StatusBar_ShowsXAndYUnderThePointer()
+        Run(Sub(form)
+                Raise(form.PanelDraw, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, CInt(xoffset + 2 * xscaleValue), CInt(yoffset - 3 * yscaleValue), 0))
+                Assert.InRange(CDbl(form.StatusLabelX.Text.Replace(" x = ", "")), 1.95, 2.05)
+                Assert.InRange(CDbl(form.StatusLabely.Text.Replace(" y = ", "")), 2.95, 3.05)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub Registration_ResetClearsTheKeyAndNoKeyIsAccepted()
+        Run(Sub(form)
+                Global.FunctionPlotter.My.Settings.RegistrationKey = "Some Key"
+                form.Button2.PerformClick()
+                Assert.Equal("", Global.FunctionPlotter.My.Settings.RegistrationKey)
+                Global.FunctionPlotter.My.MyProject.Forms.RegistrationForm.ShowDialog()
+                Assert.False(RegistrationSuccessfull)
+                Assert.True(quitProgram)
+                Global.FunctionPlotter.My.MyProject.Forms.EvaluationForm.ShowDialog()
+            End Sub, Sub(dialog)
+                         If TypeOf dialog Is RegistrationForm Then
+                             DirectCast(dialog, RegistrationForm).KeyTextBox.Text = "ABCD-1234"
+                             DirectCast(dialog, RegistrationForm).RegisterButton.PerformClick()
+                             DirectCast(dialog, RegistrationForm).QuitButton.PerformClick()
+                         ElseIf TypeOf dialog Is EvaluationForm Then
+                             DirectCast(dialog, EvaluationForm).ContinueButton.PerformClick()
+                         Else
+                             dialog.DialogResult = DialogResult.OK
+                         End If
+                     End Sub)
+        Assert.Contains("The product registration key is invalid.", Dialogs(1))
+        Assert.Equal("Function Plotter Evaluation: ", Dialogs.Last())
+    End Sub
+
 End Class

@@ -27,14 +27,17 @@ Module Ui
         Dim failure As Exception = Nothing
         Dim worker As New Thread(
             Sub()
+                Dim answered As New HashSet(Of Form)
                 Dim timer As New Windows.Forms.Timer With {.Interval = 300}
+                ' The answer runs from the message loop, not inside Tick, so that a dialog it opens in
+                ' turn is answered too.
                 AddHandler timer.Tick,
                     Sub()
                         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                            If f.Modal AndAlso f.Visible Then
+                            If f.Modal AndAlso f.Visible AndAlso answered.Add(f) Then
                                 Dim message = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                 Dialogs.Add(f.Text & ": " & If(message Is Nothing, "", CStr(message.GetValue(f))))
-                                If answer Is Nothing Then f.DialogResult = DialogResult.Cancel Else answer(f)
+                                f.BeginInvoke(If(answer, Sub(dialog As Form) dialog.DialogResult = DialogResult.Cancel), f)
                             End If
                         Next
                     End Sub
@@ -56,8 +59,8 @@ Module Ui
             End Sub)
         worker.SetApartmentState(ApartmentState.STA)
         worker.Start()
-        Assert.True(worker.Join(120000), "the test did not finish in time")
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        Assert.True(worker.Join(60000), "the test did not finish in time; dialogs: " & String.Join(" | ", Dialogs))
+        If failure IsNot Nothing Then Throw New Exception(failure.Message & " Dialogs: " & String.Join(" | ", Dialogs), failure)
     End Sub
 
     ''' <summary>Answers a file dialog by typing the file name and pressing its Open or Save button.</summary>
