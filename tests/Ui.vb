@@ -28,20 +28,35 @@ Module Ui
         Dim worker As New Thread(
             Sub()
                 Dim answered As New HashSet(Of Form)
-                Dim timer As New Windows.Forms.Timer With {.Interval = 300}
-                ' The answer runs from the message loop, not inside Tick, so that a dialog it opens in
-                ' turn is answered too.
-                AddHandler timer.Tick,
+                Dim done As Boolean = False
+                ' A second thread watches for modal dialogs and has each answered on the UI thread,
+                ' so that a dialog the answer opens in turn is answered too.
+                Dim watcher As New Thread(
                     Sub()
-                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                            If f.Modal AndAlso f.Visible AndAlso answered.Add(f) Then
-                                Dim message = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                Dialogs.Add(f.Text & ": " & If(message Is Nothing, "", CStr(message.GetValue(f))))
-                                f.BeginInvoke(If(answer, Sub(dialog As Form) dialog.DialogResult = DialogResult.Cancel), f)
-                            End If
-                        Next
-                    End Sub
-                timer.Start()
+                        While Not done
+                            Try
+                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                    If f.Modal AndAlso f.Visible AndAlso f.IsHandleCreated AndAlso answered.Add(f) Then
+                                        Dim message = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                        Dialogs.Add(f.Text & ": " & If(message Is Nothing, "", CStr(message.GetValue(f))))
+                                        f.BeginInvoke(New MethodInvoker(
+                                            Sub()
+                                                Try
+                                                    If answer Is Nothing Then f.DialogResult = DialogResult.Cancel Else answer(f)
+                                                Catch ex As Exception
+                                                    failure = If(failure, ex)
+                                                    f.Close()
+                                                End Try
+                                            End Sub))
+                                    End If
+                                Next
+                            Catch ex As InvalidOperationException
+                            End Try
+                            Thread.Sleep(200)
+                        End While
+                    End Sub)
+                watcher.Start()
+                AddHandler Application.ThreadException, Sub(sender, e) failure = If(failure, e.Exception)
                 Try
                     Dim form = Main()
                     form.Show()
@@ -53,7 +68,7 @@ Module Ui
                     SavedFunctions = True
                     Main().Close()
                     Pump()
-                    timer.Dispose()
+                    done = True
                     Global.FunctionPlotter.My.MyProject.Forms.MainForm = Nothing
                 End Try
             End Sub)
