@@ -23,6 +23,7 @@ Public Class JobTests
                 Assert.True(CountPixels(Color.Maroon) > 50)
                 Assert.True(CountPixels(Color.Indigo) > 50)
                 Assert.Equal(0, CountPixels(Color.DarkGreen))
+                Assert.True(CountPixels(Color.Gray) > 50)
                 Assert.Contains("{sin(x)}", form.StatusLabel.Text)
             End Sub)
     End Sub
@@ -136,6 +137,8 @@ Public Class JobTests
                 Assert.Equal("-10", form.RangeMin.Text)
                 Click(form.GridToolStripButton)
                 Assert.False(form.DrawGridCheckBox.Checked)
+                Pump()
+                Assert.True(CountPixels(Color.Gray) < 50)
                 form.DrawGridCheckBox.Checked = True
                 Assert.True(DrawGridLines)
             End Sub)
@@ -196,7 +199,11 @@ Public Class JobTests
                 Assert.EndsWith("SampleFunctions.graph", form.Text)
                 Assert.Equal(5, form.List2.Items.Count)
                 form.NewMenuItem.PerformClick()
-                Assert.Empty(form.List2.Items)
+                form.mnuAddFunction.PerformClick()
+                form.ButtonGold.PerformClick()
+                form.EditFunctionTextBox.Text = "x"
+                form.SaveButton.PerformClick()
+                Assert.StartsWith("|  |Gold|", form.List2.Items.Cast(Of String)().Single())
                 form.mnuOpen.PerformClick()
                 Pump()
                 Assert.Equal("Open: ", Dialogs.Single())
@@ -213,14 +220,26 @@ Public Class JobTests
                 Assert.Equal(1D, StepSizeValue)
                 Assert.Equal("-5", GetIniString("X-axisPlotRangeMin=", IniFileName))
                 Assert.Equal("Bisque", GraphBackColor.Name)
+                form.mnuSettings.PerformClick()
+                Pump()
+                Assert.Equal("True", GetIniString("SameXYscale=", IniFileName))
             End Sub, Sub(dialog)
                          Dim settings = DirectCast(dialog, SettingsForm)
-                         settings.XaxisPlotRange1TextBox.Text = "5"
-                         settings.XaxisPlotRange2Textbox.Text = "-5"
-                         settings.GraphStepSizeComboBox.Text = "5"
-                         settings.cboBgColor.SelectedItem = Color.Bisque
+                         If Dialogs.Count = 1 Then
+                             settings.XaxisPlotRange1TextBox.Text = "5"
+                             settings.XaxisPlotRange2Textbox.Text = "-5"
+                             settings.GraphStepSizeComboBox.Text = "5"
+                             settings.cboBgColor.SelectedItem = Color.Bisque
+                         Else
+                             settings.SameXYscaleCheckBox.Checked = True
+                         End If
                          settings.OKButton.PerformClick()
                      End Sub)
+        Run(Sub(form)
+                Assert.True(SameXYscale)
+                Assert.Equal("-" & form.DomainMax.Text, form.DomainMin.Text)
+                Assert.NotEqual("5", form.DomainMax.Text)
+            End Sub, keepFiles:=True)
     End Sub
 
     <Fact>

@@ -35,6 +35,7 @@ Module Ui
                     Sub()
                         While Not done
                             Try
+                                answered.RemoveWhere(Function(f) Not f.Visible)
                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                     If f.Modal AndAlso f.Visible AndAlso f.IsHandleCreated AndAlso answered.Add(f) Then
                                         Dim message = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
