@@ -8,7 +8,7 @@ Imports System.Threading
 ''' program's modules use, and answers every modal dialog the test opens.
 ''' </summary>
 Module Ui
-    Public ReadOnly Home As String = Environment.GetEnvironmentVariable("HOME")
+    Public ReadOnly Home As String = Directory.CreateDirectory(Environment.GetEnvironmentVariable("HOME")).FullName
     Public ReadOnly AppFolder As String = Path.Combine(Home, "FunctionPlotter")
     ''' <summary>Caption and message of each modal dialog answered, in order.</summary>
     Public Dialogs As New List(Of String)
