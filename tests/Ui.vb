@@ -38,10 +38,11 @@ Module Ui
                                 answered.RemoveWhere(Function(f) Not f.Visible)
                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                     If f.Modal AndAlso f.Visible AndAlso f.IsHandleCreated AndAlso answered.Add(f) Then
-                                        Dim message = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                        Dialogs.Add(f.Text & ": " & If(message Is Nothing, "", CStr(message.GetValue(f))))
                                         f.BeginInvoke(New MethodInvoker(
                                             Sub()
+                                                ' Read on the UI thread, once the dialog's Load has set its caption.
+                                                Dim message = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                                Dialogs.Add(f.Text & ": " & If(message Is Nothing, "", CStr(message.GetValue(f))))
                                                 Try
                                                     If answer Is Nothing Then f.DialogResult = DialogResult.Cancel Else answer(f)
                                                 Catch ex As Exception
