@@ -37,6 +37,8 @@ Partial Public Class MainForm
         End If
         List1.Items.Clear()
         List2.Items.Clear()
+        ActionFlag = "Draw"
+        PanelDraw.Invalidate()
     End Sub
 
     Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpen.Click

@@ -113,7 +113,7 @@ Partial Public Class MainForm
                 ' Steps are one tenth of the new span: a 10 wide domain gives a step of 1.
                 XtickStepSize = (XaxisPlotRange2 - XaxisPlotRange1) / 10
                 YtickStepSize = (YaxisPlotRange2 - YaxisPlotRange1) / 10
-                XLabelTickStepSize = YtickStepSize
+                XLabelTickStepSize = XtickStepSize
                 YLabelTickStepSize = YtickStepSize
 
                 RangeMax.Text = YaxisPlotRange2.ToString
@@ -338,6 +338,8 @@ Partial Public Class MainForm
             ' hint message.
             List1.Items.RemoveAt(ItemIndex)
             List2.Items.RemoveAt(ItemIndex)
+            ActionFlag = "Draw"
+            PanelDraw.Invalidate()
 
             SavedFunctions = False
 

@@ -440,6 +440,8 @@ Partial Public Class MainForm
             List2.Items.Clear()
             FunctionsFileName = dialog.FileName             'assign filename
             OpenFunctions(FunctionsFileName)                'subrotine getting from the file
+            ActionFlag = "Draw"
+            PanelDraw.Invalidate()
             dialog.Dispose()                                'gets rid of dialog box
             ' Marks the list as matching the file just loaded.
             SavedFunctions = True

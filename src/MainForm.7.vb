@@ -291,6 +291,7 @@ Partial Public Class MainForm
         If FunctionListBox.Visible = True Then
             ' The label toggles the list, so a second click hides it.
             FunctionListBox.Visible = False
+            ColorPicker.Visible = True
             Exit Sub
         End If
 
@@ -899,6 +900,7 @@ Partial Public Class MainForm
             PanelGraphics = PanelDraw.CreateGraphics()
             ' Drawing through CreateGraphics is not retained by the panel.
             PanelGraphics.DrawImage(bmpDrawingSurface, 0, 0, bmpDrawingSurface.Width, bmpDrawingSurface.Height)
+            PanelGraphics.Dispose()
         End If
 
     End Sub

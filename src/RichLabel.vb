@@ -7,6 +7,11 @@ Public Class RichLabel
     Private _backColor2 As Color = Color.White
     Private _stretch As Boolean = False
 
+    Public Sub New()
+        ' Mono draws no text in an AutoSize label with a FixedSingle border through TextRenderer.
+        UseCompatibleTextRendering = True
+    End Sub
+
     Public Property BackColor2() As Color
         Get
             Return _backColor2

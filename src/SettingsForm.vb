@@ -74,6 +74,7 @@ Public Class SettingsForm
         GraphAxisColor = incomingGraphAxisColor
         GraphBackColor = incomingGraphBackColor
         DrawXYaxis = True
+        ActionFlag = "Draw"
         MainForm.PanelDraw.Invalidate()
         Me.Close()
     End Sub
@@ -168,6 +169,7 @@ Public Class SettingsForm
         GraphAxisColor = tempGraphAxisColor
         MainForm.PanelDraw.BackColor = GraphBackColor
         MainForm.PanelDraw.ForeColor = GraphLineColor
+        ActionFlag = "Draw"
         MainForm.PanelDraw.Invalidate()
 
     End Sub

@@ -82,7 +82,6 @@ Public Class JobTests
                 form.RemoveFunctionToolStripMenuItem.PerformClick()
                 Assert.Equal(4, form.List1.Items.Count)
                 Assert.Equal(4, form.List2.Items.Count)
-                form.PanelContextRedraw.PerformClick()
                 Pump()
                 Assert.Equal(0, CountPixels(Color.Red))
                 Assert.True(CountPixels(Color.Blue) > 50)
@@ -96,6 +95,9 @@ Public Class JobTests
                 form.EditFunctionTextBox.Text = "x"
                 form.ButtonMaroon.PerformClick()
                 Assert.True(CountPixels(Color.Maroon) > 50)
+                Raise(form.PopFunctionLabel, "OnClick", EventArgs.Empty)
+                Raise(form.PopFunctionLabel, "OnClick", EventArgs.Empty)
+                Assert.True(form.ColorPicker.Visible)
                 form.ColorPicker.SelectedItem = Color.Gold
                 Assert.Equal(Color.Gold, form.PanelLineColor.BackColor)
                 form.line3Button.PerformClick()
@@ -131,10 +133,13 @@ Public Class JobTests
                 Click(form.UpToolStripButton)
                 Assert.Equal("11", form.RangeMax.Text)
                 Click(form.DownToolStripButton)
+                form.RangeMin.Text = "-5"
+                form.RangeMax.Text = "5"
                 Click(form.ZoomInToolStripButton)
                 Assert.Equal("5", form.DomainMax.Text)
+                Assert.Equal(XtickStepSize, XLabelTickStepSize)
                 Click(form.ZoomOutToolStripButton)
-                Assert.Equal("-10", form.RangeMin.Text)
+                Assert.Equal(-5.0, Val(form.RangeMin.Text))
                 Click(form.GridToolStripButton)
                 Assert.False(form.DrawGridCheckBox.Checked)
                 Pump()
@@ -199,6 +204,8 @@ Public Class JobTests
                 Assert.EndsWith("SampleFunctions.graph", form.Text)
                 Assert.Equal(5, form.List2.Items.Count)
                 form.NewMenuItem.PerformClick()
+                Pump()
+                Assert.Equal(0, CountPixels(Color.Red))
                 form.mnuAddFunction.PerformClick()
                 form.ButtonGold.PerformClick()
                 form.EditFunctionTextBox.Text = "x"
@@ -208,6 +215,7 @@ Public Class JobTests
                 Pump()
                 Assert.Equal("Open: ", Dialogs.Single())
                 Assert.Equal(5, form.List2.Items.Count)
+                Assert.Equal(0, CountPixels(Color.Gold))
             End Sub, ChooseFile(graph), keepFiles:=True)
     End Sub
 
@@ -223,6 +231,11 @@ Public Class JobTests
                 form.mnuSettings.PerformClick()
                 Pump()
                 Assert.Equal("True", GetIniString("SameXYscale=", IniFileName))
+                Assert.True(CountPixels(Color.Lavender) > 1000)
+                Assert.True(CountPixels(Color.Red) > 50)
+                form.mnuSettings.PerformClick()
+                Pump()
+                Assert.True(CountPixels(Color.Lavender) > 1000)
             End Sub, Sub(dialog)
                          Dim settings = DirectCast(dialog, SettingsForm)
                          If Dialogs.Count = 1 Then
@@ -230,8 +243,16 @@ Public Class JobTests
                              settings.XaxisPlotRange2Textbox.Text = "-5"
                              settings.GraphStepSizeComboBox.Text = "5"
                              settings.cboBgColor.SelectedItem = Color.Bisque
-                         Else
+                         ElseIf Dialogs.Count = 2 Then
                              settings.SameXYscaleCheckBox.Checked = True
+                             settings.cboBgColor.SelectedItem = Color.Lavender
+                         Else
+                             ' Apply shows Bisque; Cancel must bring Lavender back.
+                             settings.cboBgColor.SelectedItem = Color.Bisque
+                             settings.ApplyButton.PerformClick()
+                             Pump()
+                             settings.CancelBtn.PerformClick()
+                             Exit Sub
                          End If
                          settings.OKButton.PerformClick()
                      End Sub)
