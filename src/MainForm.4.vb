@@ -108,14 +108,18 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Only a paint requested with ActionFlag = "Draw" rebuilds bmpDrawingSurface and copies it to
-    ''' the panel. The flag is cleared at the end, so each request gives one rebuild.
+    ''' Only a paint requested with ActionFlag = "Draw" rebuilds bmpDrawingSurface; any other paint
+    ''' copies the last drawing to the panel. The flag is cleared at the end, so each request gives
+    ''' one rebuild.
     ''' </summary>
     Private Sub PanelDraw_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanelDraw.Paint
         'Draw graphing region. If ActionFlag = "Draw" then draw all checked functions to terminal.
-        ' Else do not execute code inside this sub.
+        ' Else only copy the last drawing, so that a repaint the program did not ask for keeps it.
 
-        If ActionFlag <> "Draw" Then Return
+        If ActionFlag <> "Draw" Then
+            e.Graphics.DrawImage(bmpDrawingSurface, 0, 0, bmpDrawingSurface.Width, bmpDrawingSurface.Height)
+            Return
+        End If
         Dim i As Integer
         Dim AllFunctions As String = Nothing
         Dim G As Graphics

@@ -25,6 +25,11 @@ Public Class JobTests
                 Assert.Equal(0, CountPixels(Color.DarkGreen))
                 Assert.True(CountPixels(Color.Gray) > 50)
                 Assert.Contains("{sin(x)}", form.StatusLabel.Text)
+                ' A repaint the program did not ask for (a dialog or menu closing over it) keeps the plot.
+                ActionFlag = ""
+                Dim shown As New Bitmap(form.PanelDraw.Width, form.PanelDraw.Height)
+                form.PanelDraw.DrawToBitmap(shown, New Rectangle(0, 0, shown.Width, shown.Height))
+                Assert.True(CountPixels(Color.Red, shown) > 50)
             End Sub)
     End Sub
 

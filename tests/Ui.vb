@@ -106,12 +106,13 @@ Module Ui
         Next
     End Sub
 
-    ''' <summary>Pixels of the drawing surface in exactly this colour.</summary>
-    Function CountPixels(ByVal colour As Color) As Integer
+    ''' <summary>Pixels of the drawing surface (or of the picture given) in exactly this colour.</summary>
+    Function CountPixels(ByVal colour As Color, Optional ByVal picture As Bitmap = Nothing) As Integer
+        picture = If(picture, bmpDrawingSurface)
         Dim count As Integer = 0
-        For x As Integer = 0 To bmpDrawingSurface.Width - 1
-            For y As Integer = 0 To bmpDrawingSurface.Height - 1
-                If bmpDrawingSurface.GetPixel(x, y).ToArgb() = colour.ToArgb() Then count += 1
+        For x As Integer = 0 To picture.Width - 1
+            For y As Integer = 0 To picture.Height - 1
+                If picture.GetPixel(x, y).ToArgb() = colour.ToArgb() Then count += 1
             Next
         Next
         Return count
