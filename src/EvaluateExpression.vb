@@ -81,22 +81,22 @@ Module EvaluateExpression
             NextChar()
             NextToken()
             EvaluateExpression3 = ParseExpr(Nothing, ePriority.none, RadianFlag)
-            ' Both branches return the value parsed so far, so tokens left after it, such as a
-            ' stray ")", are not reported.
+            ' Tokens left after the value parsed, such as a stray ")", are reported as an error.
             If type = eTokenType.end_of_formula Then
                 If EvaluateExpression3.StartsWith("?") Then Exit Function
                 ' Double text in exponent form, such as "1E+20", is passed through Decimal to get
-                ' plain digits, "100000000000000000000". Beyond the Decimal range CDec throws, and
-                ' the catch below returns its message without a leading "?".
-                If EvaluateExpression3.Contains("E") Then EvaluateExpression3 = CDec(EvaluateExpression3)
+                ' plain digits, "100000000000000000000". Text such as 'HELLO' is left as it is.
+                ' Beyond the Decimal range CDec throws, and the catch below returns a "?" text.
+                If EvaluateExpression3.Contains("E") AndAlso IsNumeric(EvaluateExpression3) Then EvaluateExpression3 = CDec(EvaluateExpression3)
                 Exit Function
             Else
-                Exit Function
                 'Expression must end with end of formula marker
+                If Not EvaluateExpression3.StartsWith("?") Then EvaluateExpression3 = "? Unexpected text at position " & startpos.ToString
+                Exit Function
             End If
 
         Catch ex As Exception
-            Return ex.Message
+            Return "? " & ex.Message
         End Try
     End Function
 
@@ -345,9 +345,9 @@ EndOfString:
                         NextToken()
                         Exit While
                     Case eTokenType.value_number
-                        ' Double.Parse uses the current culture, so "." is taken as the decimal
-                        ' point only where that culture uses it.
-                        operand = Double.Parse(value.ToString)
+                        ' ParseNumber reads "." as the decimal point, so the text is parsed the
+                        ' same way whatever the current culture.
+                        operand = Double.Parse(value.ToString, Globalization.CultureInfo.InvariantCulture)
                         NextToken()
                         Exit While
                     Case eTokenType.open_parenthesis
@@ -384,6 +384,9 @@ EndOfString:
                         leftoperand = ParseExpr(operand, ePriority.plusminus, RadianFlag)
                         If (TypeOf operand Is Double) And (TypeOf leftoperand Is Double) Then
                             operand = CDbl(operand) + CDbl(leftoperand)
+                        ElseIf leftoperand.ToString.StartsWith("?") Then
+                            ' An error on the right is passed on, so the result still starts with "?".
+                            Return leftoperand
                         Else
                             ' Unless both sides are numbers, + joins their texts, so 'a' + 1 gives
                             ' "a1".
@@ -402,6 +405,7 @@ EndOfString:
                         If priority >= ePriority.concat Then Exit While
                         NextToken()
                         leftoperand = ParseExpr(operand, ePriority.concat, RadianFlag)
+                        If leftoperand.ToString.StartsWith("?") Then Return leftoperand
                         operand = operand.ToString & leftoperand.ToString
                     Case eTokenType.operator_mul, _
                          eTokenType.operator_div, _
@@ -559,7 +563,7 @@ EndOfString:
             ' Checked before ToLower so that uppercase E is the power-of-ten function produced by
             ' the rewrite, and lowercase e is Math.E. Uppercase E needs an argument.
             If functionname = "E" Then
-                If operand = Nothing Then
+                If operand Is Nothing Then
                     Return "? Nothing is an illegal value for scientific notation E. "
                 Else
                     Return 10 ^ operand
@@ -903,7 +907,7 @@ EndOfString:
                 For StartPosn As Integer = EPosn + 1 To Exp.Length - 1
                     EachChar = Exp.Chars(StartPosn)
                     ' Any other character ends the exponent. If nothing was collected yet, as in
-                    ' E(2) typed directly, rewriting stops for the rest of the string.
+                    ' E(2) typed directly or the E of SEC, this E is left and the next one is looked at.
                     If AllowedChars.Contains(EachChar) Then
                         'append the eachchar to powervalue
                         PowerValue &= EachChar.ToString
@@ -920,7 +924,7 @@ EndOfString:
                     Else
                         'If power value is empty we should not end the power 
                         'value with a ")"
-                        If PowerValue = String.Empty Then GoTo skipper
+                        If PowerValue = String.Empty Then Continue Do
                         'Found a delimiter append the string again here
                         RightPart = Exp.Substring(StartPosn)
                         ' Worked example: " 1.5*E-3 " becomes " 1.5*E(-3) ". Wrapping the exponent

@@ -111,8 +111,9 @@ Module FunctionPlotterGlobals
         'replace x^4 like  with like eg x*x*x*x
         Dim Terms As Boolean = True
         Dim X As Char
+        Dim N As Integer = -1
         Do
-            Dim N As Integer = Exp.IndexOf("x^")
+            N = Exp.IndexOf("x^", N + 1)
             If N > -1 Then
                 Dim p As String = ""
                 ' Only digits directly after a lowercase "x^" are collected.
@@ -124,7 +125,8 @@ Module FunctionPlotterGlobals
                 Dim ts As String = Nothing
                 Dim otm As String = "x" & "^" & p
                 ' The exponent becomes a count of x factors. For example, "x^3+1" becomes
-                ' "x*x*x+1". Replace changes every occurrence of that exact "x^3" text at once.
+                ' "x*x*x+1". Only this occurrence is replaced, so "x^12" keeps its digits when "x^1"
+                ' is, and x^0, x^-1 or x^(2) stay as they are for the evaluator.
                 Dim ptm As Decimal = CDec(Val(p))
                 For tn As Decimal = 1 To ptm
                     If tn < ptm Then
@@ -133,7 +135,7 @@ Module FunctionPlotterGlobals
                         ts = ts & "x"
                     End If
                 Next
-                Exp = Replace(Exp, otm, ts)
+                If ptm > 0 Then Exp = Exp.Substring(0, N) & ts & Exp.Substring(N + otm.Length)
             Else
                 Terms = False
             End If
@@ -273,6 +275,9 @@ Module FunctionPlotterGlobals
             End If
         Catch ex As Exception
         End Try
+        P.Dispose()
+        B.Dispose()
+        F.Dispose()
     End Sub
     Sub DrawGrid(ByVal G As Graphics)
         'Draws the grid lines of the chart
@@ -373,11 +378,12 @@ Module FunctionPlotterGlobals
                 If ip > -1 Then Exp = Exp.Substring(0, ip + 1) & "*" & Exp.Substring(ip + 1)
             Loop Until ip = -1
 
-            'check x(
+            'check x( but not the end of a function name such as cot( or fix(
             c1 = UserVariable & "("
+            ip = -1
             Do
-                ip = Exp.IndexOf(c1)
-                If ip > -1 Then Exp = Exp.Substring(0, ip + 1) & "*" & Exp.Substring(ip + 1)
+                ip = Exp.IndexOf(c1, ip + 1)
+                If ip > -1 AndAlso (ip = 0 OrElse Not Char.IsLetter(Exp(ip - 1))) Then Exp = Exp.Substring(0, ip + 1) & "*" & Exp.Substring(ip + 1)
             Loop Until ip = -1
             'check )x
             c1 = ")" & UserVariable
@@ -579,14 +585,15 @@ Module FunctionPlotterGlobals
     End Function
 
     Function Xreplace(ByVal Exp As String, ByVal R As Char, ByVal value As String) As String
-        'this function replaces each char R with (value)
-        Dim rp As Integer
+        'this function replaces each char R with (value), except where R is part of a name such as tan or exp
+        Dim rp As Integer = -1
         Do
-            rp = Exp.IndexOf(R)
+            rp = Exp.IndexOf(R, rp + 1)
             ' Wrapping the value in parentheses keeps it as one term. For example, substituting -2
-            ' for x in "x*x" gives "(-2)*(-2)". Each pass searches from the start, so value must
-            ' not contain R.
-            If rp > -1 Then Exp = Exp.Substring(0, rp) & "(" & value & ")" & Exp.Substring(rp + 1)
+            ' for x in "x*x" gives "(-2)*(-2)". Each pass searches on from the last R found.
+            If rp > -1 AndAlso (rp = 0 OrElse Not Char.IsLetter(Exp(rp - 1))) AndAlso (rp = Exp.Length - 1 OrElse Not Char.IsLetter(Exp(rp + 1))) Then
+                Exp = Exp.Substring(0, rp) & "(" & value & ")" & Exp.Substring(rp + 1)
+            End If
         Loop Until rp = -1
         Return Exp
     End Function
@@ -612,15 +619,15 @@ Module FunctionPlotterGlobals
             ' made with FromArgb, such as the default background.
             iniStrings = iniStrings & ("BackGroundColor=" & GraphBackColor.Name & Chr(13) & Chr(10))
             iniStrings = iniStrings & ("Axis-LineColor=" & GraphAxisColor.Name & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("StepSize=" & StepSizeValue.ToString & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("X-axisTickStepSize=" & XtickStepSize.ToString & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("X-axisLabelStepSize=" & XLabelTickStepSize.ToString & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("X-axisPlotRangeMin=" & XaxisPlotRange1.ToString & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("X-axisPlotRangeMax=" & XaxisPlotRange2.ToString & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("Y-axisTickStepSize=" & YtickStepSize.ToString & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("Y-axisLabelStepSize=" & YLabelTickStepSize.ToString & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("Y-axisPlotRangeMin=" & YaxisPlotRange1.ToString & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("Y-axisPlotRangeMax=" & YaxisPlotRange2.ToString & Chr(13) & Chr(10))
+            iniStrings = iniStrings & ("StepSize=" & StepSizeValue.ToString(Globalization.CultureInfo.InvariantCulture) & Chr(13) & Chr(10))
+            iniStrings = iniStrings & ("X-axisTickStepSize=" & XtickStepSize.ToString(Globalization.CultureInfo.InvariantCulture) & Chr(13) & Chr(10))
+            iniStrings = iniStrings & ("X-axisLabelStepSize=" & XLabelTickStepSize.ToString(Globalization.CultureInfo.InvariantCulture) & Chr(13) & Chr(10))
+            iniStrings = iniStrings & ("X-axisPlotRangeMin=" & XaxisPlotRange1.ToString(Globalization.CultureInfo.InvariantCulture) & Chr(13) & Chr(10))
+            iniStrings = iniStrings & ("X-axisPlotRangeMax=" & XaxisPlotRange2.ToString(Globalization.CultureInfo.InvariantCulture) & Chr(13) & Chr(10))
+            iniStrings = iniStrings & ("Y-axisTickStepSize=" & YtickStepSize.ToString(Globalization.CultureInfo.InvariantCulture) & Chr(13) & Chr(10))
+            iniStrings = iniStrings & ("Y-axisLabelStepSize=" & YLabelTickStepSize.ToString(Globalization.CultureInfo.InvariantCulture) & Chr(13) & Chr(10))
+            iniStrings = iniStrings & ("Y-axisPlotRangeMin=" & YaxisPlotRange1.ToString(Globalization.CultureInfo.InvariantCulture) & Chr(13) & Chr(10))
+            iniStrings = iniStrings & ("Y-axisPlotRangeMax=" & YaxisPlotRange2.ToString(Globalization.CultureInfo.InvariantCulture) & Chr(13) & Chr(10))
             iniStrings = iniStrings & ("SameXYscale=" & SameXYscale.ToString & Chr(13) & Chr(10))
             iniStrings = iniStrings & ("DrawGrid=" & DrawGridLines.ToString & Chr(13) & Chr(10))
             iniStrings = iniStrings & ("DisplayDivisionByZeroError=" & DisplayDivisionByZeroError.ToString & Chr(13) & Chr(10))

@@ -94,20 +94,20 @@ Partial Public Class MainForm
 
             PanelDraw.BackColor = GraphBackColor
 
-            ' CDec parses with the current culture, so values like "0.1" must use that culture's
-            ' decimal separator.
-            StepSizeValue = CDec(GetIniString("StepSize=", IniFileName))
-            XtickStepSize = CDec(GetIniString("X-axisTickStepSize=", IniFileName))
-            XLabelTickStepSize = CDec(GetIniString("X-axisLabelStepSize=", IniFileName))
-            XaxisPlotRange1 = CDec(GetIniString("X-axisPlotRangeMin=", IniFileName))
+            ' Val reads "." as the decimal point whatever the culture, as SaveIniStrings writes
+            ' them, and gives 0 for a missing or empty value, which the check below catches.
+            StepSizeValue = CDec(Val(GetIniString("StepSize=", IniFileName)))
+            XtickStepSize = CDec(Val(GetIniString("X-axisTickStepSize=", IniFileName)))
+            XLabelTickStepSize = CDec(Val(GetIniString("X-axisLabelStepSize=", IniFileName)))
+            XaxisPlotRange1 = CDec(Val(GetIniString("X-axisPlotRangeMin=", IniFileName)))
             DomainMin.Text = XaxisPlotRange1.ToString
-            XaxisPlotRange2 = CDec(GetIniString("X-axisPlotRangeMax=", IniFileName))
+            XaxisPlotRange2 = CDec(Val(GetIniString("X-axisPlotRangeMax=", IniFileName)))
             DomainMax.Text = XaxisPlotRange2.ToString
-            YtickStepSize = CDec(GetIniString("Y-axisTickStepSize=", IniFileName))
-            YLabelTickStepSize = CDec(GetIniString("Y-axisLabelStepSize=", IniFileName))
-            YaxisPlotRange1 = CDec(GetIniString("Y-axisPlotRangeMin=", IniFileName))
+            YtickStepSize = CDec(Val(GetIniString("Y-axisTickStepSize=", IniFileName)))
+            YLabelTickStepSize = CDec(Val(GetIniString("Y-axisLabelStepSize=", IniFileName)))
+            YaxisPlotRange1 = CDec(Val(GetIniString("Y-axisPlotRangeMin=", IniFileName)))
             RangeMin.Text = YaxisPlotRange1.ToString
-            YaxisPlotRange2 = CDec(GetIniString("Y-axisPlotRangeMax=", IniFileName))
+            YaxisPlotRange2 = CDec(Val(GetIniString("Y-axisPlotRangeMax=", IniFileName)))
             RangeMax.Text = YaxisPlotRange2.ToString
 
             '..................................................
@@ -171,6 +171,8 @@ Partial Public Class MainForm
 
     Private Sub MainForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
 
+        ' A minimized window has no client width to widen, so the loop below would never end.
+        If WindowState = FormWindowState.Minimized Then Exit Sub
         ' Keeps the form at least 400 wide. Each pass widens it by 20 pixels until the drawing
         ' panel is at least 300 wide. Only then are the group boxes placed to the right of the
         ' panel.

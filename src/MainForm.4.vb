@@ -136,7 +136,9 @@ Partial Public Class MainForm
         If DrawXYaxis Then DrawAxis(G)
         ' Width - 1 and Height - 1 keep the right and bottom edges of the border inside the
         ' bitmap.
-        G.DrawRectangle(New Pen(GraphAxisColor, 2), New Rectangle(0, 0, PanelDraw.Width - 1, PanelDraw.Height - 1))
+        Using BorderPen As New Pen(GraphAxisColor, 2)
+            G.DrawRectangle(BorderPen, New Rectangle(0, 0, PanelDraw.Width - 1, PanelDraw.Height - 1))
+        End Using
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         ''' draw all checked functions
@@ -154,8 +156,7 @@ Partial Public Class MainForm
                 i = FunctionValue.IndexOf("=")
                 If i > -1 Then
                     GraphID = FunctionValue.Substring(0, i).Trim.ToLower
-                    ' There is no Case Else, so an unknown name before "=" keeps the GraphType of
-                    ' the previous item.
+                    ' An unknown name before "=" gives no GraphType, so DrawGraph draws nothing.
                     Select Case GraphID
                         Case "f(x)"                 '  f(x) = x^2
                             GraphType = "Cartesian"
@@ -163,6 +164,8 @@ Partial Public Class MainForm
                             GraphType = "Polar"
                         Case "x(t)"                 ' x(t) = t + sin(t) ; y(t) = t + cos(t)
                             GraphType = "Parametric"
+                        Case Else
+                            GraphType = String.Empty
                     End Select
                     CurrentExpression = FunctionValue.Substring(i + 1)
                     ' Lowercased so the letters match the lowercase "x", "a" and "t" given to
@@ -175,6 +178,7 @@ Partial Public Class MainForm
         Catch ex As Exception
 
         End Try
+        G.Dispose()
         G = e.Graphics
         G.DrawImage(bmpDrawingSurface, 0, 0, bmpDrawingSurface.Width, bmpDrawingSurface.Height)
         ActionFlag = ""
@@ -234,7 +238,7 @@ Partial Public Class MainForm
         If SameXYscale Then setSameScale()
 
         'Set clipping region
-        G.Clip = New Drawing.Region(New Rectangle(0, 0, PanelDraw.Width, PanelDraw.Height))
+        G.SetClip(New Rectangle(0, 0, PanelDraw.Width, PanelDraw.Height))
         G.SmoothingMode = Me.SmoothingMode
         'mark functionexception as true at first
         functionexception = True
@@ -285,7 +289,9 @@ Partial Public Class MainForm
                                         If Math.Sign(prevyy) + Math.Sign(yy) = 0 And Math.Abs(prevyy) + Math.Abs(yy) > Math.Abs(YaxisPlotRange1) + Math.Abs(YaxisPlotRange2) Then
                                             ' if abs(prevyy) + abs(yy) is greater than max range, then we
                                             ' have crossed 0 or infinity so don't connect the dots
-                                            G.DrawLine(New Pen(PanelDraw.BackColor), prevxx, prevyy, xx, yy)
+                                            Using GapPen As New Pen(PanelDraw.BackColor)
+                                                G.DrawLine(GapPen, prevxx, prevyy, xx, yy)
+                                            End Using
                                         Else
                                             If GraphLineType = "Line" Then
                                                 G.DrawLine(myPen, prevxx, prevyy, xx, yy)
@@ -426,6 +432,7 @@ Partial Public Class MainForm
                 End Try
             Case "3D"
         End Select
+        myPen.Dispose()
     End Sub
 
     ''' <summary>

@@ -18,8 +18,8 @@ Partial Public Class MainForm
         Dim LabelY As Single
         Dim label_font As New Font("Arial", 10)
         Dim CurrentCalcValue As String
-        Dim CurrentXvalue, PrevXvalue As Integer
-        Dim CurrentYvalue, PrevYvalue As Integer
+        Dim CurrentXvalue, PrevXvalue As Single
+        Dim CurrentYvalue, PrevYvalue As Single
         Dim FunctionProperty() As String
 
         Dim ScreenRange As Decimal
@@ -63,6 +63,8 @@ Partial Public Class MainForm
             FuncLinePen = New Pen(GraphLineColor)
             GraphLineStyle = FunctionProperty(3)
             GraphLineWidth = FunctionProperty(4)
+            FuncLinePen.DashStyle = GraphLineStyle
+            FuncLinePen.Width = GraphLineWidth
             FunctionEval = FunctionProperty(5)
 
             'Processing Line starts here ***************************************************************************
@@ -79,6 +81,8 @@ Partial Public Class MainForm
                         GraphType = "Polar"
                     Case "x(t)"
                         GraphType = "Parametric"
+                    Case Else
+                        GraphType = String.Empty
                 End Select
                 ' Reset for each function so that its first visible point starts a fresh curve
                 ' instead of joining the previous function's last point.
@@ -91,9 +95,9 @@ Partial Public Class MainForm
                         For first2 = XaxisPlotRange1 To XaxisPlotRange2 Step StepSizeValue
                             sx = CurrentExpression
                             If sx = Nothing Then Exit For
-                            ' Every "x" in the text is replaced. Rounding to 5 decimals keeps the
-                            ' substituted number short.
-                            sx = Replace(sx, "x", Math.Round(first2, 5).ToString)
+                            ' Every "x" outside a name such as exp is replaced. Rounding to 5
+                            ' decimals keeps the substituted number short.
+                            sx = Xreplace(sx, "x"c, Math.Round(first2, 5).ToString)
                             ox = EvaluateExpression.EvaluateExpression3(sx, Graphing, RadianFlag)
                             ' A result that starts with "?", is "NaN" or is empty means there is
                             ' no value at this x. Resetting FirstTime breaks the curve so that no
@@ -102,10 +106,10 @@ Partial Public Class MainForm
                                 FirstTime = True
                                 Continue For
                             End If
-                            CurrentXvalue = CInt(Convert.ToSingle(first2) * ConversionFactorX + OffsetValueX)
-                            CurrentYvalue = CInt(-Val(ox) * ConversionFactorY + OffsetValueY)
+                            CurrentXvalue = CSng(Convert.ToSingle(first2) * ConversionFactorX + OffsetValueX)
+                            CurrentYvalue = CSng(-Val(ox) * ConversionFactorY + OffsetValueY)
                             ' Points outside the margin are neither drawn nor stored as the
-                            ' previous point.
+                            ' previous point, and end the run so that no line bridges the gap.
                             If CurrentYvalue >= e.MarginBounds.Top AndAlso CurrentYvalue <= e.MarginBounds.Top + e.MarginBounds.Height Then
                                 If CurrentXvalue >= e.MarginBounds.Left AndAlso CurrentXvalue <= e.MarginBounds.Left + e.MarginBounds.Width Then
                                     ' The first visible point is only remembered as the label
@@ -128,7 +132,11 @@ Partial Public Class MainForm
                                     End If
                                     PrevXvalue = CurrentXvalue
                                     PrevYvalue = CurrentYvalue
+                                Else
+                                    FirstTime = True
                                 End If
+                            Else
+                                FirstTime = True
                             End If
                         Next
                         ' Label nudges: move right 14 to clear the Y axis, move up 20 to clear the
@@ -145,7 +153,7 @@ Partial Public Class MainForm
                         ' -π to π. Math.Cos and Math.Sin below always take radians.
                         For StepSizeDecimal = XaxisPlotRange1 * Math.PI To XaxisPlotRange2 * Math.PI Step StepSizeValue
                             sx = CurrentExpression
-                            sx = Replace(sx, "a", Math.Round(StepSizeDecimal, 5).ToString)
+                            sx = Xreplace(sx, "a"c, Math.Round(StepSizeDecimal, 5).ToString)
                             ox = EvaluateExpression.EvaluateExpression3(sx, Graphing, RadianFlag)
                             If ox.StartsWith("?") Or ox = "NaN" Or ox = String.Empty Then
                                 FirstTime = True
@@ -153,8 +161,8 @@ Partial Public Class MainForm
                             End If
                             ' Polar to Cartesian: x = r cos a, y = r sin a. Example: r = 2 at a =
                             ' π/2 gives (0, 2).
-                            CurrentXvalue = CInt(CDbl(ox) * Math.Cos(StepSizeDecimal) * ConversionFactorX + OffsetValueX)
-                            CurrentYvalue = CInt(-CDbl(ox) * Math.Sin(StepSizeDecimal) * ConversionFactorY + OffsetValueY)
+                            CurrentXvalue = CSng(CDbl(ox) * Math.Cos(StepSizeDecimal) * ConversionFactorX + OffsetValueX)
+                            CurrentYvalue = CSng(-CDbl(ox) * Math.Sin(StepSizeDecimal) * ConversionFactorY + OffsetValueY)
                             If CurrentYvalue >= e.MarginBounds.Top AndAlso CurrentYvalue <= e.MarginBounds.Top + e.MarginBounds.Height Then
                                 If CurrentXvalue >= e.MarginBounds.Left AndAlso CurrentXvalue <= e.MarginBounds.Left + e.MarginBounds.Width Then
                                     If FirstTime Then
@@ -172,7 +180,11 @@ Partial Public Class MainForm
                                     End If
                                     PrevXvalue = CurrentXvalue
                                     PrevYvalue = CurrentYvalue
+                                Else
+                                    FirstTime = True
                                 End If
+                            Else
+                                FirstTime = True
                             End If
                         Next
                         If FunctionOffsetX >= OffsetValueX And FunctionOffsetX <= OffsetValueX + 14 Then FunctionOffsetX += 14
@@ -204,22 +216,22 @@ Partial Public Class MainForm
                             Exit Sub
                         End If
                         For StepSize2 = XaxisPlotRange1 To XaxisPlotRange2 Step StepSizeValue
-                            osx = Replace(expr1, "t", Math.Round(StepSize2, 5).ToString) 'X value
+                            osx = Xreplace(expr1, "t"c, Math.Round(StepSize2, 5).ToString) 'X value
                             oox = EvaluateExpression.EvaluateExpression3(osx, Graphing, RadianFlag)
                             ' The Y part is evaluated only when the X part produced a value.
                             If oox.StartsWith("?") Or oox = "NaN" Or oox = String.Empty Then
                                 FirstTime = True
                                 Continue For
                             End If
-                            sx = Replace(expr2, "t", Math.Round(StepSize2, 5).ToString) 'Y value
+                            sx = Xreplace(expr2, "t"c, Math.Round(StepSize2, 5).ToString) 'Y value
                             ox = EvaluateExpression.EvaluateExpression3(sx, Graphing, RadianFlag)
                             If ox.StartsWith("?") Or ox = "NaN" Or ox = String.Empty Then
                                 FirstTime = True
                                 Continue For
                             End If
 
-                            CurrentXvalue = CInt(CDbl(oox) * ConversionFactorX + OffsetValueX)
-                            CurrentYvalue = CInt(-CDbl(ox) * ConversionFactorY + OffsetValueY)
+                            CurrentXvalue = CSng(CDbl(oox) * ConversionFactorX + OffsetValueX)
+                            CurrentYvalue = CSng(-CDbl(ox) * ConversionFactorY + OffsetValueY)
                             If CurrentYvalue >= e.MarginBounds.Top AndAlso CurrentYvalue <= e.MarginBounds.Top + e.MarginBounds.Height Then
                                 If CurrentXvalue >= e.MarginBounds.Left AndAlso CurrentXvalue <= e.MarginBounds.Left + e.MarginBounds.Width Then
                                     If FirstTime Then
@@ -237,7 +249,11 @@ Partial Public Class MainForm
                                     End If
                                     PrevXvalue = CurrentXvalue
                                     PrevYvalue = CurrentYvalue
+                                Else
+                                    FirstTime = True
                                 End If
+                            Else
+                                FirstTime = True
                             End If
                         Next
                         If FunctionOffsetX >= OffsetValueX And FunctionOffsetX <= OffsetValueX + 14 Then FunctionOffsetX += 14
@@ -252,10 +268,14 @@ Partial Public Class MainForm
 
                 StringToPrint += FunctionValue + ",   "
             End If
+            FuncLinePen.Dispose()
         Next
 
         ' Prints all plotted function texts, each followed by ",   ", 10 below the margin.
         g.DrawString(StringToPrint, FontforFunction, FunctionBrush, e.MarginBounds.Left + 10, e.MarginBounds.Top + e.MarginBounds.Height + 10)
+        FunctionBrush.Dispose()
+        FontforFunction.Dispose()
+        label_font.Dispose()
     End Sub
 
     Private Sub PrintAxis(ByVal e As PrintPageEventArgs)
@@ -425,8 +445,11 @@ Partial Public Class MainForm
         ' The text starts 200 left of the page centre and 20 above the page bottom.
         g.DrawString(stringtoprint1, TimestampFont, numBrush, CSng((e.PageBounds.Width / 2) - 200), 
         e.PageBounds.Height - 20)
-
-
+        TimestampFont.Dispose()
+        linePen.Dispose()
+        YLinePen.Dispose()
+        numBrush.Dispose()
+        Gridfont.Dispose()
     End Sub
 
     Public Sub OpenFileofFunctions()
@@ -442,10 +465,10 @@ Partial Public Class MainForm
             OpenFunctions(FunctionsFileName)                'subrotine getting from the file
             ActionFlag = "Draw"
             PanelDraw.Invalidate()
-            dialog.Dispose()                                'gets rid of dialog box
             ' Marks the list as matching the file just loaded.
             SavedFunctions = True
         End If
+        dialog.Dispose()                                'gets rid of dialog box
     End Sub
 
 

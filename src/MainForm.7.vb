@@ -34,9 +34,9 @@ Partial Public Class MainForm
             .OverwritePrompt = False
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 SaveFunctions(.FileName)
-                .Dispose()
                 SavedFunctions = True
             End If
+            .Dispose()
         End With
     End Sub
     Sub SaveFunctions(ByVal filename As String)
@@ -813,7 +813,7 @@ Partial Public Class MainForm
                     ' This is a single trial evaluation with the variable set to 1. A function
                     ' that fails there is not drawn even if it is defined elsewhere. A result
                     ' starting with "?", equal to "NaN" or "infinity", or empty counts as failure.
-                    ModifiedFunctionString = Replace(FunctionString, "x", "1")
+                    ModifiedFunctionString = Xreplace(FunctionString, "x"c, "1")
                     Answer = EvaluateExpression.EvaluateExpression3(ModifiedFunctionString, Graphing, RadianFlag)
                     NewCurrentExpression = FunctionString
 
@@ -825,7 +825,7 @@ Partial Public Class MainForm
 
                 Case "Polar"
 
-                    ModifiedFunctionString = Replace(FunctionString, "a", "1")
+                    ModifiedFunctionString = Xreplace(FunctionString, "a"c, "1")
                     Answer = EvaluateExpression.EvaluateExpression3(ModifiedFunctionString, Graphing, RadianFlag)
                     NewCurrentExpression = FunctionString
 
@@ -839,7 +839,7 @@ Partial Public Class MainForm
 
                     '   Plot the first function
 
-                    ModifiedFunctionString = Replace(FunctionString, "t", "1")
+                    ModifiedFunctionString = Xreplace(FunctionString, "t"c, "1")
 
                     Answer = EvaluateExpression.EvaluateExpression3(ModifiedFunctionString, Graphing, RadianFlag)
 
@@ -849,7 +849,7 @@ Partial Public Class MainForm
 
                     '   Do second function now
 
-                    ModifiedFunctionString = Replace(Function2String, "t", "1")
+                    ModifiedFunctionString = Xreplace(Function2String, "t"c, "1")
 
                     Answer2 = EvaluateExpression.EvaluateExpression3(ModifiedFunctionString, Graphing, RadianFlag)
 
@@ -886,7 +886,9 @@ Partial Public Class MainForm
             G.Clear(GraphBackColor)
             ' The border uses Width-1 and Height-1 so its right and bottom edges fall inside the
             ' bitmap.
-            G.DrawRectangle(New Pen(GraphAxisColor, 2), New Rectangle(0, 0, PanelDraw.Width - 1, PanelDraw.Height - 1))
+            Using BorderPen As New Pen(GraphAxisColor, 2)
+                G.DrawRectangle(BorderPen, New Rectangle(0, 0, PanelDraw.Width - 1, PanelDraw.Height - 1))
+            End Using
 
             If DrawGridLines Then DrawGrid(G)
             DrawAxis(G)
@@ -894,6 +896,7 @@ Partial Public Class MainForm
             '   Plot the new function
 
             DrawGraph(G, NewCurrentExpression.ToLower)
+            G.Dispose()
 
             '   Show the plot on the screen
 

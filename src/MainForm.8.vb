@@ -79,7 +79,8 @@ Partial Public Class MainForm
         If e.Index >= 0 Then
             itemColor = CType(CType(sender, _
                 ComboBox).Items(e.Index), Color)
-            clipRect = New Rectangle(1, e.Bounds.Top + 0, e.Bounds.Width + 0, e.Bounds.Height - 0)
+            ' A square swatch at the left, so the name drawn beside it stays readable.
+            clipRect = New Rectangle(1, e.Bounds.Top + 0, e.Bounds.Height + 0, e.Bounds.Height - 0)
             drawBrush = Brushes.White
             ' Draw the background of the item.
             e.DrawBackground()
@@ -90,8 +91,10 @@ Partial Public Class MainForm
             Else
                 drawBrush = Brushes.Black
             End If
-            e.Graphics.DrawRectangle(New Pen(itemColor), clipRect)
-            e.Graphics.FillRectangle(New SolidBrush(itemColor), clipRect)
+            Using itemPen As New Pen(itemColor), itemBrush As New SolidBrush(itemColor)
+                e.Graphics.DrawRectangle(itemPen, clipRect)
+                e.Graphics.FillRectangle(itemBrush, clipRect)
+            End Using
             ' Grows the rectangle by one pixel so the black border sits just outside the swatch.
             clipRect.Inflate(1, 1)
             e.Graphics.DrawRectangle(Pens.Black, clipRect)

@@ -52,9 +52,15 @@ Public Class SettingsForm
 
         incomingGraphBackColor = GraphBackColor
         incomingGraphAxisColor = GraphAxisColor
+        incomingStepSizeValue = StepSizeValue
+        incomingDrawGridLines = DrawGridLines
+        incomingSameXYscale = SameXYscale
+        ' A colour with no name in the lists, such as the default background, stays pending.
+        tempGraphBackColor = GraphBackColor
+        tempGraphAxisColor = GraphAxisColor
 
-        ' Changing SelectedIndex from -1 fires SelectedIndexChanged, which fills the temp colours
-        ' that Apply reads.
+        ' Changing SelectedIndex from -1 fires SelectedIndexChanged, which sets the temp colours
+        ' that Apply reads to the colour found.
         cboBgColor.SelectedIndex = getColorIndex((cboBgColor), GraphBackColor.Name)
         cboAxisColor.SelectedIndex = getColorIndex((cboAxisColor), GraphAxisColor.Name)
     End Sub
@@ -73,6 +79,14 @@ Public Class SettingsForm
         YaxisPlotRange2 = incomingYaxisPlotRange2
         GraphAxisColor = incomingGraphAxisColor
         GraphBackColor = incomingGraphBackColor
+        StepSizeValue = incomingStepSizeValue
+        DrawGridLines = incomingDrawGridLines
+        SameXYscale = incomingSameXYscale
+        MainForm.PanelDraw.BackColor = GraphBackColor
+        MainForm.DomainMin.Text = XaxisPlotRange1.ToString
+        MainForm.DomainMax.Text = XaxisPlotRange2.ToString
+        MainForm.RangeMin.Text = YaxisPlotRange1.ToString
+        MainForm.RangeMax.Text = YaxisPlotRange2.ToString
         DrawXYaxis = True
         ActionFlag = "Draw"
         MainForm.PanelDraw.Invalidate()
@@ -229,7 +243,7 @@ Public Class SettingsForm
         Xaxisstep = Convert.ToSingle(ColorPanel.Width / (XaxisPlotRange2 - XaxisPlotRange1))
         Yaxisstep = Convert.ToSingle(ColorPanel.Height / (YaxisPlotRange2 - YaxisPlotRange1))
 
-        graph.Clip = New Region(New Rectangle(0, 0, ColorPanel.Width, ColorPanel.Height))
+        graph.SetClip(New Rectangle(0, 0, ColorPanel.Width, ColorPanel.Height))
 
         graph.DrawRectangle(Pens.Black, New Rectangle(0, 0, ColorPanel.Width - 1, ColorPanel.Height - 1))
         graph.DrawRectangle(Pens.Black, New Rectangle(0, 0, ColorPanel.Width, ColorPanel.Height))
@@ -239,6 +253,8 @@ Public Class SettingsForm
 
         'draw y-axis line
         graph.DrawLine(GridPen, haftWidth, 5, haftWidth, ColorPanel.Height - 10)
+        GridPen.Dispose()
+        graph.Dispose()
 
     End Sub
     ''' <summary>
@@ -270,7 +286,8 @@ Public Class SettingsForm
         ' Index is -1 when there is no item to draw, and reading Items(-1) would throw.
         If e.Index >= 0 Then
             ComboBoxColors = CType(CType(sender, ComboBox).Items(e.Index), Color)
-            rectangle = New Rectangle(2, e.Bounds.Top + 2, e.Bounds.Width - 5, e.Bounds.Height - 5)
+            ' A square swatch at the left, so the name drawn beside it stays readable.
+            rectangle = New Rectangle(2, e.Bounds.Top + 2, e.Bounds.Height - 5, e.Bounds.Height - 5)
             forecolor = Brushes.White
             e.DrawBackground()
             e.DrawFocusRectangle()
@@ -281,9 +298,10 @@ Public Class SettingsForm
                 forecolor = Brushes.Black
             End If
 
-            e.Graphics.DrawRectangle(New Pen(ComboBoxColors), rectangle)
-
-            e.Graphics.FillRectangle(New SolidBrush(ComboBoxColors), rectangle)
+            Using itemPen As New Pen(ComboBoxColors), itemBrush As New SolidBrush(ComboBoxColors)
+                e.Graphics.DrawRectangle(itemPen, rectangle)
+                e.Graphics.FillRectangle(itemBrush, rectangle)
+            End Using
 
             rectangle.Inflate(1, 1)
 
@@ -302,7 +320,8 @@ Public Class SettingsForm
 
         If e.Index >= 0 Then
             ComboBoxColors = CType(CType(sender, ComboBox).Items(e.Index), Color)
-            rectangle = New Rectangle(2, e.Bounds.Top + 2, e.Bounds.Width - 5, e.Bounds.Height - 5)
+            ' A square swatch at the left, so the name drawn beside it stays readable.
+            rectangle = New Rectangle(2, e.Bounds.Top + 2, e.Bounds.Height - 5, e.Bounds.Height - 5)
             forecolor = Brushes.White
             e.DrawBackground()
             e.DrawFocusRectangle()
@@ -313,9 +332,10 @@ Public Class SettingsForm
                 forecolor = Brushes.Black
             End If
 
-            e.Graphics.DrawRectangle(New Pen(ComboBoxColors), rectangle)
-
-            e.Graphics.FillRectangle(New SolidBrush(ComboBoxColors), rectangle)
+            Using itemPen As New Pen(ComboBoxColors), itemBrush As New SolidBrush(ComboBoxColors)
+                e.Graphics.DrawRectangle(itemPen, rectangle)
+                e.Graphics.FillRectangle(itemBrush, rectangle)
+            End Using
 
             rectangle.Inflate(1, 1)
 
@@ -347,8 +367,7 @@ Public Class SettingsForm
     End Sub
     ''' <summary>
     ''' Both combo boxes are filled with the same list, so the bound taken from cboBgColor also fits
-    ''' cboAxisColor. If no name matches, the function returns Integer's default 0 and the first
-    ''' colour is selected.
+    ''' cboAxisColor. If no name matches, the function returns -1 and no colour is selected.
     ''' </summary>
     Private Function getColorIndex(ByVal obj As Object, ByVal colorname As String) As Integer
         Dim i As Integer
@@ -359,6 +378,7 @@ Public Class SettingsForm
                 Return i
             End If
         Next
+        Return -1
     End Function
 
     Private inputError As Boolean
@@ -368,6 +388,9 @@ Public Class SettingsForm
     Private incomingYLabelTickStepSize As Single
     Private incomingGraphBackColor As Color
     Private incomingGraphAxisColor As Color
+    Private incomingStepSizeValue As Decimal
+    Private incomingDrawGridLines As Boolean
+    Private incomingSameXYscale As Boolean
     Private incomingXaxisPlotRange1 As Single
     Private incomingXaxisPlotRange2 As Single
     Private incomingYaxisPlotRange1 As Single

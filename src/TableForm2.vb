@@ -15,8 +15,9 @@ Public Class TableForm2
 
     Private Sub TableForm2_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' Activated fires every time the window regains focus, so the table is rebuilt from the
-        ' current text boxes whenever the user comes back to it.
-        CalculateButton.PerformClick()
+        ' current text boxes whenever the user comes back to it. Closing the message about a
+        ' non-numeric box activates the window again, so that message comes only from the button.
+        If IsNumeric(FromTextBox.Text) And IsNumeric(ToTextBox.Text) And IsNumeric(StepTextBox.Text) Then CalculateButton.PerformClick()
     End Sub
 
     Private Sub TableForm2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -295,8 +296,8 @@ Public Class TableForm2
 
             ' The outer Catch swallows any failure so the cursor is always reset below.
             XYListView.Items.Add(String.Empty)
-            XYListView.Items(iK).SubItems.Add(String.Empty)
-            XYListView.Items(iK).SubItems.Add(String.Empty)
+            XYListView.Items(iK + 1).SubItems.Add(String.Empty)
+            XYListView.Items(iK + 1).SubItems.Add(String.Empty)
 
         Catch ex As Exception
         End Try

@@ -52,6 +52,11 @@ Public Class JobTests
                 form.FunctionListBox.SelectedIndex = 4
                 Raise(form.FunctionListBox, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
                 Assert.Equal("sin(x)", form.EditFunctionTextBox.Text)
+                ' The a of tan is not taken for the variable.
+                form.PolarRadioButton.Checked = True
+                form.ButtonDarkGreen.PerformClick()
+                form.EditFunctionTextBox.Text = "tan(a)"
+                Assert.True(CountPixels(Color.DarkGreen) > 50)
                 form.DiscardButton.PerformClick()
                 Assert.Equal(6, form.List1.Items.Count)
             End Sub)

@@ -21,6 +21,9 @@ Public Class RuleTests
     <InlineData("1<>1 or 2>3", "False")>
     <InlineData("2E3+1", "2001")>
     <InlineData("1.5E-3", "0.0015")>
+    <InlineData("5E0", "5")>
+    <InlineData("EXP(0)+2E3", "2001")>
+    <InlineData("'HELLO' & 1", "HELLO1")>
     Sub Evaluator_AppliesPrecedenceAndOperators(ByVal expression As String, ByVal expected As String)
         Assert.Equal(expected, Evaluate(expression))
     End Sub
@@ -58,8 +61,23 @@ Public Class RuleTests
     <InlineData("1 = 'a'", "? Wrong operator.")>
     <InlineData("-'a'", "? You can use minus only with numbers.")>
     <InlineData("2 3", "? Unexpected number without previous operator.")>
+    <InlineData("1+sqr(-1)", "? -1 is an illegal value for Sqr. ")>
+    <InlineData("'a' & sqr(-1)", "? -1 is an illegal value for Sqr. ")>
+    <InlineData("2(3)", "? Unexpected text at position 2")>
+    <InlineData("1+2)", "? Unexpected text at position 4")>
     Sub Evaluator_AnswersErrorsWithAQuestionMarkText(ByVal expression As String, ByVal expected As String)
         Assert.Equal(expected, Evaluate(expression))
+    End Sub
+
+    <Fact>
+    Sub Evaluator_ReadsThePointAsTheDecimalPointInAnyCulture()
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Assert.Equal("3", Evaluate("1.5*2"))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
     End Sub
 
     <Fact>
@@ -80,6 +98,7 @@ Public Class RuleTests
     <InlineData("2(3)+(4)5", "", "2*(3)+(4)*5")>
     <InlineData("2sin(1)+(1)cos(1)", "", "2*sin(1)+(1)*cos(1)")>
     <InlineData("2e", "", "2*e")>
+    <InlineData("cot(t)+t(1)", "t", "cot(t)+t*(1)")>
     Sub InsertImpliedMultiplication_AddsTheMissingSigns(ByVal expression As String, ByVal variable As String, ByVal expected As String)
         Assert.Equal(expected, InsertImpliedMultiplication(expression, variable))
     End Sub
@@ -88,6 +107,13 @@ Public Class RuleTests
     Sub Xreplace_PutsEachValueInParentheses()
         Assert.Equal("(-2)*(-2)+1", Xreplace("x*x+1", "x"c, "-2"))
         Assert.Equal("4", Evaluate(Xreplace("x*x", "x"c, "-2")))
+        Assert.Equal("exp((0))+tan((0))", Xreplace(Xreplace("exp(x)+tan(a)", "x"c, "0"), "a"c, "0"))
+    End Sub
+
+    <Fact>
+    Sub ReplacePowerTerms_WritesEachWholePowerAsFactors()
+        Assert.Equal("x+x*x*x*x*x*x*x*x*x*x*x*x", ReplacePowerTerms("x^1+x^12"))
+        Assert.Equal("x*x+x^-1+x^0+x^(2)", ReplacePowerTerms("x^2+x^-1+x^0+x^(2)"))
     End Sub
 
     <Fact>
@@ -98,6 +124,20 @@ Public Class RuleTests
         Assert.Equal("0.1", GetIniString("StepSize=", ini))
         Assert.Equal("", GetIniString("Missing=", ini))
         Assert.Equal("", GetIniString("StepSize=", ini & ".none"))
+    End Sub
+
+    <Fact>
+    Sub IniFile_KeepsThePointInAnyCultureAndFallsBackOnAMissingStep()
+        Dim culture = Globalization.CultureInfo.DefaultThreadCurrentCulture
+        Globalization.CultureInfo.DefaultThreadCurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Run(Sub(form) Assert.Equal(0.1D, StepSizeValue))
+            Run(Sub(form) Assert.Equal(0.1D, StepSizeValue), keepFiles:=True)
+        Finally
+            Globalization.CultureInfo.DefaultThreadCurrentCulture = culture
+        End Try
+        File.WriteAllText(Path.Combine(AppFolder, "functionplotter.ini"), "StepSize=" & vbCrLf)
+        Run(Sub(form) Assert.Equal(0.05D, StepSizeValue), keepFiles:=True)
     End Sub
 
     <Fact>
@@ -123,12 +163,18 @@ Public Class RuleTests
 
     <Fact>
     Sub SettingsDialog_RefusesEqualRangesAndCancelUndoesApply()
+        ' The background Defaultvalues sets has no name in the colour list.
+        Dim background As Color = Color.FromArgb(255, 255, 255, 192)
         Run(Sub(form)
+                GraphBackColor = background
                 form.mnuFunctionSettings.PerformClick()
                 Pump()
                 Assert.Equal("Error in Plot Range: Error in X-axis Plot Range (try -5 to 5)", Dialogs(1))
                 Assert.Equal(-10D, XaxisPlotRange1)
                 Assert.Equal(-10D, YaxisPlotRange1)
+                Assert.Equal("-10", form.RangeMin.Text)
+                Assert.Equal(0.1D, StepSizeValue)
+                Assert.True(DrawGridLines)
                 Assert.Equal("-10", GetIniString("X-axisPlotRangeMin=", IniFileName))
             End Sub, Sub(dialog)
                          If TypeOf dialog IsNot SettingsForm Then
@@ -138,8 +184,12 @@ Public Class RuleTests
                          Dim settings = DirectCast(dialog, SettingsForm)
                          settings.TabControl1.SelectedTab = settings.TabPage3
                          settings.YaxisPlotRange1Textbox.Text = "-4"
+                         settings.GraphStepSizeComboBox.Text = ".5"
+                         settings.DrawGridCheckBox.Checked = False
                          settings.ApplyButton.PerformClick()
                          Assert.Equal(-4D, YaxisPlotRange1)
+                         Assert.Equal(background.ToArgb(), GraphBackColor.ToArgb())
+                         Assert.Equal("-4", Main().RangeMin.Text)
                          Pump()
                          settings.XaxisPlotRange1TextBox.Text = "3"
                          settings.XaxisPlotRange2Textbox.Text = "3"
@@ -147,6 +197,36 @@ Public Class RuleTests
                          Assert.True(settings.Visible)
                          settings.CancelBtn.PerformClick()
                      End Sub)
+    End Sub
+
+    <Fact>
+    Sub PrintPage_BreaksACurveThatLeavesTheMarginAndKeepsTheLineWidth()
+        Dim page As New Bitmap(1100, 850)
+        Run(Sub(form)
+                form.List1.Items.Clear()
+                form.List2.Items.Clear()
+                For Each entry As String In {"f(x) =x^20|  |Green|0|1|Line", "f(x) =tan(x)|  |Red|0|1|Line", "f(x) =2|  |Blue|0|3|Line"}
+                    form.List1.Items.Add(entry.Substring(0, entry.IndexOf("|")), True)
+                    form.List2.Items.Add(entry.Substring(entry.IndexOf("|")))
+                Next
+                Using g As Graphics = Graphics.FromImage(page)
+                    Dim e As New Printing.PrintPageEventArgs(g, New Rectangle(100, 100, 900, 650), New Rectangle(0, 0, 1100, 850), Nothing)
+                    form.GetType().GetMethod("PrintDocument1_PrintPage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, New Object() {form.PrintDocument1, e})
+                End Using
+            End Sub)
+        ' 45 page units per unit from x = -10 at 100: tan(x) leaves the margin after x = 1.4 (page
+        ' x 613) and comes back at x = 1.7 (page x 626); f(x) = 2 lies at page y 360.
+        Dim across As Integer = 0
+        Dim width As Integer = 0
+        For y As Integer = 100 To 750
+            For x As Integer = 615 To 624
+                If page.GetPixel(x, y).ToArgb() = Color.Red.ToArgb() Then across += 1
+            Next
+            If page.GetPixel(300, y).ToArgb() = Color.Blue.ToArgb() Then width += 1
+        Next
+        Assert.Equal(0, across)
+        Assert.True(width >= 3)
+        Assert.True(CountPixels(Color.Red, page) > 500)
     End Sub
 
     <Fact>
@@ -164,6 +244,8 @@ Public Class RuleTests
                          Assert.True(table.FunctionGroupBox.Visible)
                          table.FromTextBox.Text = "a"
                          table.CalculateButton.PerformClick()
+                         ' Coming back to the window does not repeat the message.
+                         Raise(table, "OnActivated", EventArgs.Empty)
                          table.FromTextBox.Text = "0"
                          table.StepTextBox.Text = "x"
                          table.CalculateButton.PerformClick()
