@@ -9,6 +9,7 @@ Partial Public Class MainForm
         Dim g As Graphics = e.Graphics
         Dim StringToPrint As String = Nothing
         Dim FirstTime As Boolean
+        Dim OutsideMargin As Boolean
         Dim spaceCount As Short = 0
         Dim LineStyle, LineColor, FunctionEval As String
 
@@ -109,7 +110,8 @@ Partial Public Class MainForm
                             CurrentXvalue = CSng(Convert.ToSingle(first2) * ConversionFactorX + OffsetValueX)
                             CurrentYvalue = CSng(-Val(ox) * ConversionFactorY + OffsetValueY)
                             ' Points outside the margin are neither drawn nor stored as the
-                            ' previous point, and end the run so that no line bridges the gap.
+                            ' previous point. OutsideMargin keeps the next point inside from being
+                            ' joined to the last one across the gap; the label anchor stays.
                             If CurrentYvalue >= e.MarginBounds.Top AndAlso CurrentYvalue <= e.MarginBounds.Top + e.MarginBounds.Height Then
                                 If CurrentXvalue >= e.MarginBounds.Left AndAlso CurrentXvalue <= e.MarginBounds.Left + e.MarginBounds.Width Then
                                     ' The first visible point is only remembered as the label
@@ -119,7 +121,7 @@ Partial Public Class MainForm
                                         FunctionOffsetY = CurrentYvalue
                                         FirstTime = False
                                     Else 'not first time
-                                        If Not (Math.Sign(PrevYvalue) + Math.Sign(CurrentYvalue) = 0 And (Math.Abs(PrevYvalue) + Math.Abs(CurrentYvalue) > (Math.Abs(YaxisPlotRange1) + Math.Abs(YaxisPlotRange2)))) Then
+                                        If Not OutsideMargin AndAlso Not (Math.Sign(PrevYvalue) + Math.Sign(CurrentYvalue) = 0 And (Math.Abs(PrevYvalue) + Math.Abs(CurrentYvalue) > (Math.Abs(YaxisPlotRange1) + Math.Abs(YaxisPlotRange2)))) Then
                                             ' Any setting other than "Line" draws a 6-unit circle
                                             ' centred on the previous point, so the last visible
                                             ' point of a run gets no circle.
@@ -132,11 +134,12 @@ Partial Public Class MainForm
                                     End If
                                     PrevXvalue = CurrentXvalue
                                     PrevYvalue = CurrentYvalue
+                                    OutsideMargin = False
                                 Else
-                                    FirstTime = True
+                                    OutsideMargin = True
                                 End If
                             Else
-                                FirstTime = True
+                                OutsideMargin = True
                             End If
                         Next
                         ' Label nudges: move right 14 to clear the Y axis, move up 20 to clear the
@@ -170,7 +173,7 @@ Partial Public Class MainForm
                                         FunctionOffsetY = CurrentYvalue
                                         FirstTime = False
                                     Else 'not first time
-                                        If Not (Math.Sign(PrevYvalue) + Math.Sign(CurrentYvalue) = 0 And (Math.Abs(PrevYvalue) + Math.Abs(CurrentYvalue) > (Math.Abs(YaxisPlotRange1) + Math.Abs(YaxisPlotRange2)))) Then
+                                        If Not OutsideMargin AndAlso Not (Math.Sign(PrevYvalue) + Math.Sign(CurrentYvalue) = 0 And (Math.Abs(PrevYvalue) + Math.Abs(CurrentYvalue) > (Math.Abs(YaxisPlotRange1) + Math.Abs(YaxisPlotRange2)))) Then
                                             If FunctionEval = "Line" Then
                                                 g.DrawLine(FuncLinePen, PrevXvalue, PrevYvalue, CurrentXvalue, CurrentYvalue)
                                             Else
@@ -180,11 +183,12 @@ Partial Public Class MainForm
                                     End If
                                     PrevXvalue = CurrentXvalue
                                     PrevYvalue = CurrentYvalue
+                                    OutsideMargin = False
                                 Else
-                                    FirstTime = True
+                                    OutsideMargin = True
                                 End If
                             Else
-                                FirstTime = True
+                                OutsideMargin = True
                             End If
                         Next
                         If FunctionOffsetX >= OffsetValueX And FunctionOffsetX <= OffsetValueX + 14 Then FunctionOffsetX += 14
@@ -239,7 +243,7 @@ Partial Public Class MainForm
                                         FunctionOffsetY = CurrentYvalue
                                         FirstTime = False
                                     Else 'not first time
-                                        If Not (Math.Sign(PrevYvalue) + Math.Sign(CurrentYvalue) = 0 And (Math.Abs(PrevYvalue) + Math.Abs(CurrentYvalue) > (Math.Abs(YaxisPlotRange1) + Math.Abs(YaxisPlotRange2)))) Then
+                                        If Not OutsideMargin AndAlso Not (Math.Sign(PrevYvalue) + Math.Sign(CurrentYvalue) = 0 And (Math.Abs(PrevYvalue) + Math.Abs(CurrentYvalue) > (Math.Abs(YaxisPlotRange1) + Math.Abs(YaxisPlotRange2)))) Then
                                             If FunctionEval = "Line" Then
                                                 g.DrawLine(FuncLinePen, PrevXvalue, PrevYvalue, CurrentXvalue, CurrentYvalue)
                                             Else
@@ -249,11 +253,12 @@ Partial Public Class MainForm
                                     End If
                                     PrevXvalue = CurrentXvalue
                                     PrevYvalue = CurrentYvalue
+                                    OutsideMargin = False
                                 Else
-                                    FirstTime = True
+                                    OutsideMargin = True
                                 End If
                             Else
-                                FirstTime = True
+                                OutsideMargin = True
                             End If
                         Next
                         If FunctionOffsetX >= OffsetValueX And FunctionOffsetX <= OffsetValueX + 14 Then FunctionOffsetX += 14
