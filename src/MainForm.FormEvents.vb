@@ -3,7 +3,6 @@ Imports System.Drawing.Printing
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Imaging
 Partial Public Class MainForm
-    Inherits System.Windows.Forms.Form
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim bckClr As String

@@ -15,7 +15,6 @@ Imports System.Windows.Forms
 
 
 Partial Public Class MainForm
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Copies the y scale to x and rebuilds a symmetric domain from the whole panel width, so both

@@ -2,7 +2,6 @@ Imports System.Drawing.Drawing2D
 Imports System.Drawing.Printing
 
 Partial Public Class MainForm
-    Inherits System.Windows.Forms.Form
 
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles PrintDocument1.PrintPage

@@ -3,7 +3,6 @@ Imports System.Drawing.Drawing2D
 Imports System.IO
 
 Partial Public Class MainForm
-    Inherits System.Windows.Forms.Form
 
 
     Sub SaveFileofFunctions()

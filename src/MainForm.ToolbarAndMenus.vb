@@ -9,7 +9,6 @@ Imports System.CodeDom.Compiler
 Imports System.Math
 
 Partial Public Class MainForm
-    Inherits System.Windows.Forms.Form
 
 #Region "Toolstrip"
 

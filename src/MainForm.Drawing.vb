@@ -2,7 +2,6 @@ Imports System.Math
 Imports System.Drawing.Drawing2D
 
 Partial Public Class MainForm
-    Inherits System.Windows.Forms.Form
 
     'Flag to let program know whether to invoke Save or SaveAs dialog.
     'String to hold selected function. (use ByRef)
