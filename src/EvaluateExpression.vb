@@ -939,7 +939,6 @@ EndOfString:
                 If PowerValue.Trim = String.Empty Then Exit Do
             End If
         Loop Until EPosn <= -1
-skipper:
         Return Trim(Exp)
 
     End Function

@@ -10,13 +10,8 @@ Partial Public Class MainForm
         'Put current x and y coordinates on status bar when going into draw area.
         'Convert pixel coordinates to x and y values based on current x and y scales.
         Dim xValue As String = (e.X / xscaleValue - xoffset / xscaleValue).ToString
-        Dim yValue As String = (xoffset / xscaleValue - e.Y / yscaleValue).ToString
-        Dim px As Integer
-        Dim py As Integer
 
         Try
-            px = e.X
-            py = e.Y
             If xValue <> "NaN" Then
                 ' Pixel to graph value: x = (pixel - xoffset) / xscaleValue. Example: pixel 250,
                 ' xoffset 200 and xscaleValue 50 give 1.00.
@@ -100,7 +95,7 @@ Partial Public Class MainForm
             ' Process.Start with a bare file name opens it with its associated program, relative
             ' to the current directory. Any failure, a missing file or no viewer, shows the same
             ' message.
-            Dim proc As System.Diagnostics.Process = System.Diagnostics.Process.Start("FunctionPlotter.pdf")
+            System.Diagnostics.Process.Start("FunctionPlotter.pdf")
         Catch ex As Exception
             MessageBox.Show("FunctionPlotter.pdf not found.", "Function Plotter", MessageBoxButtons.OK)
         End Try

@@ -9,27 +9,19 @@ Partial Public Class MainForm
         Dim StringToPrint As String = Nothing
         Dim FirstTime As Boolean
         Dim OutsideMargin As Boolean
-        Dim spaceCount As Short = 0
         Dim LineStyle, LineColor, FunctionEval As String
 
 
         Dim FuncLinePen As Pen
-        Dim LabelX As Single
-        Dim LabelY As Single
-        Dim label_font As New Font("Arial", 10)
-        Dim CurrentCalcValue As String
         Dim CurrentXvalue, PrevXvalue As Single
         Dim CurrentYvalue, PrevYvalue As Single
         Dim FunctionProperty() As String
 
-        Dim ScreenRange As Decimal
         Dim StepSizeDecimal As Decimal
         Dim sx, ox, osx, oox As String
         Dim first2, StepSize2 As Decimal
-        Dim px, py As Integer
 
         Dim ConversionFactorX, ConversionFactorY, OffsetValueX, OffsetValueY As Single
-        Dim LabelXOffset, LabelYOffset, PrintAreaHeight, PrintAreaWidth As Single
         Dim FunctionOffsetX, FunctionOffsetY As Single
         Dim FunctionBrush As SolidBrush
         Dim FontforFunction As New Font("Arial", 10, FontStyle.Bold)
@@ -279,7 +271,6 @@ Partial Public Class MainForm
         g.DrawString(StringToPrint, FontforFunction, FunctionBrush, e.MarginBounds.Left + 10, e.MarginBounds.Top + e.MarginBounds.Height + 10)
         FunctionBrush.Dispose()
         FontforFunction.Dispose()
-        label_font.Dispose()
     End Sub
 
     Private Sub PrintAxis(ByVal e As PrintPageEventArgs)
@@ -290,9 +281,6 @@ Partial Public Class MainForm
         Dim CONTINUOUSy As Integer
 
         ' ********************************************Default settings for grid *******************************
-        Dim linePen As New Pen(GraphLineColor)
-        linePen.DashStyle = GraphLineStyle
-        linePen.Width = GraphLineWidth
         Dim YLinePen As New Pen(GraphAxisColor)
         Dim numBrush As New SolidBrush(GraphAxisColor)
         Dim Gridfont As New Font("Arial", 10, FontStyle.Regular)
@@ -306,13 +294,11 @@ Partial Public Class MainForm
         Dim ConversionFactorX As Single = Convert.ToSingle(e.MarginBounds.Width / (XaxisPlotRange2 - XaxisPlotRange1))
         Dim ConversionFactorY As Single = Convert.ToSingle(e.MarginBounds.Height / (YaxisPlotRange2 - YaxisPlotRange1))
 
-        Dim PrintAppearanceX1, PrintAppearanceY1, PrintAppearanceX2, PrintAppearanceY2, PrintAppearanceHeight, PrintAppearanceWidth, r, rr As Single
-        Dim i, Offset, PrintAreaWidth, PrintAreaHeight, PrintAppearanceTopy, PrintAppearanceLeftx, PrintAppearanceRightx, PrintAppearanceBottomy As Integer
-        Dim first, first2, StepSize2, FirstPrintValueX As Single
-        Dim FirstPrintValueY, dStepSizeValueYTicks As Decimal
-        Dim second, StepSize, SecondPrintValueX As Single
+        Dim PrintAppearanceX2, PrintAppearanceY2, r, rr As Single
+        Dim PrintAppearanceTopy, PrintAppearanceLeftx, PrintAppearanceRightx, PrintAppearanceBottomy As Integer
+        Dim first, first2 As Single
+        Dim SecondPrintValueX As Single
         Dim SecondPrintValueY As Decimal
-        Dim xLabelFont As Font
 
         'Calculating Grid
 
@@ -321,8 +307,6 @@ Partial Public Class MainForm
         'Draw Border
         e.Graphics.DrawRectangle(Pens.Black, e.MarginBounds)   'this draws a rectangle around the print image zone
         e.Graphics.DrawRectangle(Pens.Gray, e.PageBounds)       'draws rectangle of border of the page
-        PrintAppearanceHeight = e.MarginBounds.Height        'bounds of the printable area of the reoport
-        PrintAppearanceWidth = e.MarginBounds.Width
 
         'Grid LInes
         If DrawGridLines Then
@@ -450,7 +434,6 @@ Partial Public Class MainForm
         g.DrawString(stringtoprint1, TimestampFont, numBrush, CSng((e.PageBounds.Width / 2) - 200), 
         e.PageBounds.Height - 20)
         TimestampFont.Dispose()
-        linePen.Dispose()
         YLinePen.Dispose()
         numBrush.Dispose()
         Gridfont.Dispose()
@@ -483,7 +466,6 @@ Partial Public Class MainForm
         Dim FunctionValueTxt As String
         Dim position As Integer
         Dim functionProperty As String
-        Dim LastShowXaxis As Boolean
         Dim SampleSpaccing As String
         Dim SampleFunctions() As String
         Dim i As Integer

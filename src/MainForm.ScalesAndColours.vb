@@ -1,19 +1,3 @@
-Imports System.Drawing.Drawing2D
-Imports System.Drawing.Printing
-Imports System.ComponentModel.ByteConverter
-Imports System.Math
-Imports System.Threading.Thread
-Imports Microsoft.SqlServer.server
-Imports Microsoft.VisualBasic
-Imports System.Drawing.Color
-Imports System.Windows.Forms.Form
-Imports System.Drawing.Drawing2D.LinearGradientBrush
-Imports Microsoft.Win32
-
-Imports FunctionPlotter.HoverColorTrackbar
-Imports System.Windows.Forms
-
-
 Partial Public Class MainForm
 
     ''' <summary>
@@ -79,7 +63,7 @@ Partial Public Class MainForm
             itemColor = CType(CType(sender, _
                 ComboBox).Items(e.Index), Color)
             ' A square swatch at the left, so the name drawn beside it stays readable.
-            clipRect = New Rectangle(1, e.Bounds.Top + 0, e.Bounds.Height + 0, e.Bounds.Height - 0)
+            clipRect = New Rectangle(1, e.Bounds.Top, e.Bounds.Height, e.Bounds.Height)
             drawBrush = Brushes.White
             ' Draw the background of the item.
             e.DrawBackground()

@@ -4,8 +4,6 @@ Imports System.Drawing
 Imports System.Drawing.Printing
 Imports System.Drawing.Drawing2D
 Imports System.IO
-Imports System.Resources
-Imports System.CodeDom.Compiler
 Imports System.Math
 
 Partial Public Class MainForm
@@ -183,10 +181,6 @@ Partial Public Class MainForm
 
             'draw a label
             ApplyLabelToGraph()
-
-        ElseIf txt = "" Then
-
-        ElseIf txt = "" Then
 
         End If
 
@@ -512,7 +506,7 @@ Partial Public Class MainForm
                 ' below applies even if the dialog is cancelled.
                 .PageSettings = PrintDocument1.DefaultPageSettings
 
-                .PageSettings.PaperSize.RawKind = 9 'A4
+                .PageSettings.PaperSize.RawKind = PaperKind.A4
 
                 .PageSettings.Landscape = True
 
