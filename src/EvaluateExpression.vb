@@ -839,7 +839,6 @@ EndOfString:
         Dim EPosn As Integer
         Dim PowerValue As String
 
-        Dim Zeros As String = "000000000000000000000000000000"
         AllowedNumerals = "1234567890"
 
         ' The padding gives every E a character before it, so the backward look at EPosn - 1 stays

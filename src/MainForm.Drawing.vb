@@ -191,13 +191,10 @@ Partial Public Class MainForm
         Dim ColorArray(1) As Color
         ColorArray(0) = Color.Black
         ColorArray(1) = Color.White
-        Dim reset As Integer = 0
         Dim FunctionProperties As String = FunctionPlotterGlobals.FunctionProperties
         Dim GraphLineType As String
         Dim functionexception As Boolean
-        Dim UserExpression As String
         Dim myPen As Pen
-        Dim EvaluatedExpression As String
         Dim answerX As String
         Dim tempStoreExpression As String
         Dim xx As Int64
@@ -205,7 +202,6 @@ Partial Public Class MainForm
 
         ' Split into strings using the '|' as a delimiter.
         Dim Vals() As String = FunctionProperties.Split(New Char() {"|"c})
-        UserExpression = Vals(1)
         GraphLineColorName = Vals(2)
         GraphLineStyle = CInt(Vals(3))
         GraphLineWidth = CInt(Vals(4))
@@ -224,7 +220,6 @@ Partial Public Class MainForm
         myPen = New Pen(GraphLineColor, GraphLineWidth)
         ' The number maps onto DashStyle: 0 Solid, 1 Dash, 2 Dot, 3 DashDot, 4 DashDotDot.
         myPen.DashStyle = CType(GraphLineStyle, DashStyle)
-        EvaluatedExpression = ""
         StatusLabelError.Text = Nothing
 
         setXYscales()

@@ -4,14 +4,12 @@ Imports System.Drawing.Drawing2D
 Imports System.Drawing.Imaging
 Partial Public Class MainForm
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim bckClr As String
         Dim axisClr As String
         Dim drwGrid As String
         Dim OneClick As String
 
-        Dim lastPath As String
-        lastPath = Environment.CurrentDirectory
         Me.Top = 0      'Set upper left corner of the form to 0,0 so the form appears in the upper left-hand corner of the screen
         Me.Left = 0
 
@@ -218,7 +216,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' SaveAsFlag makes the save prompt for a file name. SavedFunctions is set afterwards so
         ' the save is not repeated.
         If SavedFunctions = False Then       'SavedFunctions is declared false when the application starts running and is only True when a file is saved to disk or opened from disk.

@@ -381,7 +381,7 @@ Partial Public Class MainForm
         ' The marker character is placed right after the inserted text so that its index gives the
         ' new caret position. The function text must not already contain it, because IndexOf and
         ' Replace act only on the first occurrence.
-        Const QuestionMark As Char = ChrW(126)
+        Const CaretMarker As Char = "~"c
         Dim Function2String As String
         Dim Function2InsertionPointerPosition As Integer
         Dim After2InsertionPointerPosition As Integer
@@ -411,21 +411,21 @@ Partial Public Class MainForm
 
             If InsertionPointerPosition >= FunctionString.Length Then
 
-                FunctionString = FunctionString & TempString & QuestionMark
+                FunctionString = FunctionString & TempString & CaretMarker
 
             Else
 
-                FunctionString = FunctionString.Substring(0, InsertionPointerPosition) & TempString & QuestionMark & FunctionString.Substring(InsertionPointerPosition)
+                FunctionString = FunctionString.Substring(0, InsertionPointerPosition) & TempString & CaretMarker & FunctionString.Substring(InsertionPointerPosition)
 
             End If
 
             ' For example, "2+x" with the caret at 2 and the item "sin(x)" becomes "2+sin(x)" &
             ' marker & "x". The index is 8, so the caret lands just after "sin(x)".
-            AfterInsertionPointerPosition = FunctionString.IndexOf(QuestionMark)
+            AfterInsertionPointerPosition = FunctionString.IndexOf(CaretMarker)
 
-            '   Remove the QuestionMark
+            '   Remove the marker
 
-            FunctionString = Replace(FunctionString, QuestionMark, "", 1, 1)
+            FunctionString = Replace(FunctionString, CaretMarker, "", 1, 1)
 
             '  Change x to t for parametric or a for polar functions
 
@@ -467,19 +467,19 @@ Partial Public Class MainForm
 
             If Function2InsertionPointerPosition >= Function2String.Length Then
 
-                Function2String = Function2String.Substring(0, Function2InsertionPointerPosition) & TempString2 & QuestionMark
+                Function2String = Function2String.Substring(0, Function2InsertionPointerPosition) & TempString2 & CaretMarker
 
             Else
 
-                Function2String = Function2String.Substring(0, Function2InsertionPointerPosition) & TempString2 & QuestionMark & Function2String.Substring(Function2InsertionPointerPosition)
+                Function2String = Function2String.Substring(0, Function2InsertionPointerPosition) & TempString2 & CaretMarker & Function2String.Substring(Function2InsertionPointerPosition)
 
             End If
 
-            After2InsertionPointerPosition = Function2String.IndexOf(QuestionMark)
+            After2InsertionPointerPosition = Function2String.IndexOf(CaretMarker)
 
-            '   Remove the QuestionMark and change x to t
+            '   Remove the marker and change x to t
 
-            Function2String = Replace(Function2String, QuestionMark, "", 1, 1)
+            Function2String = Replace(Function2String, CaretMarker, "", 1, 1)
             ' Every "(x)" becomes "(t)" here whatever graph type is selected. The length is
             ' unchanged, so the caret index still holds.
             Function2String = Replace(Function2String, "(x)", "(t)")

@@ -9,7 +9,7 @@ Partial Public Class MainForm
         Dim StringToPrint As String = Nothing
         Dim FirstTime As Boolean
         Dim OutsideMargin As Boolean
-        Dim LineStyle, LineColor, FunctionEval As String
+        Dim LineColor, FunctionEval As String
 
 
         Dim FuncLinePen As Pen
@@ -17,9 +17,9 @@ Partial Public Class MainForm
         Dim CurrentYvalue, PrevYvalue As Single
         Dim FunctionProperty() As String
 
-        Dim StepSizeDecimal As Decimal
+        Dim radX As Decimal
         Dim sx, ox, osx, oox As String
-        Dim first2, StepSize2 As Decimal
+        Dim decimalX, radT As Decimal
 
         Dim ConversionFactorX, ConversionFactorY, OffsetValueX, OffsetValueY As Single
         Dim FunctionOffsetX, FunctionOffsetY As Single
@@ -49,7 +49,6 @@ Partial Public Class MainForm
             ' and fields 1 to 5 follow. OpenFunctions substitutes DefaultFunctionProperties unless
             ' there are exactly five bars, which keeps indexes 1 to 5 in range.
             FunctionProperty = FunctionProperties.Split("|")
-            LineStyle = FunctionProperty(1)
             LineColor = FunctionProperty(2)
             GraphLineColor = getColorValue(LineColor)
             FuncLinePen = New Pen(GraphLineColor)
@@ -84,12 +83,12 @@ Partial Public Class MainForm
                     Case "Cartesian"
                         ' The Decimal loop variable keeps repeated steps exact: 0.1 added ten
                         ' times is exactly 1.
-                        For first2 = XaxisPlotRange1 To XaxisPlotRange2 Step StepSizeValue
+                        For decimalX = XaxisPlotRange1 To XaxisPlotRange2 Step StepSizeValue
                             sx = CurrentExpression
                             If sx = Nothing Then Exit For
                             ' Every "x" outside a name such as exp is replaced. Rounding to 5
                             ' decimals keeps the substituted number short.
-                            sx = Xreplace(sx, "x"c, Math.Round(first2, 5).ToString)
+                            sx = Xreplace(sx, "x"c, Math.Round(decimalX, 5).ToString)
                             ox = EvaluateExpression.EvaluateExpression3(sx, Graphing, RadianFlag)
                             ' A result that starts with "?", is "NaN" or is empty means there is
                             ' no value at this x. Resetting FirstTime breaks the curve so that no
@@ -98,7 +97,7 @@ Partial Public Class MainForm
                                 FirstTime = True
                                 Continue For
                             End If
-                            CurrentXvalue = CSng(Convert.ToSingle(first2) * ConversionFactorX + OffsetValueX)
+                            CurrentXvalue = CSng(Convert.ToSingle(decimalX) * ConversionFactorX + OffsetValueX)
                             CurrentYvalue = CSng(-Val(ox) * ConversionFactorY + OffsetValueY)
                             ' Points outside the margin are neither drawn nor stored as the
                             ' previous point. OutsideMargin keeps the next point inside from being
@@ -145,9 +144,9 @@ Partial Public Class MainForm
                     Case "Polar"
                         ' The X range is taken as multiples of π for the angle, so -1 to 1 sweeps
                         ' -π to π. Math.Cos and Math.Sin below always take radians.
-                        For StepSizeDecimal = XaxisPlotRange1 * Math.PI To XaxisPlotRange2 * Math.PI Step StepSizeValue
+                        For radX = XaxisPlotRange1 * Math.PI To XaxisPlotRange2 * Math.PI Step StepSizeValue
                             sx = CurrentExpression
-                            sx = Xreplace(sx, "a"c, Math.Round(StepSizeDecimal, 5).ToString)
+                            sx = Xreplace(sx, "a"c, Math.Round(radX, 5).ToString)
                             ox = EvaluateExpression.EvaluateExpression3(sx, Graphing, RadianFlag)
                             If ox.StartsWith("?") Or ox = "NaN" Or ox = String.Empty Then
                                 FirstTime = True
@@ -155,8 +154,8 @@ Partial Public Class MainForm
                             End If
                             ' Polar to Cartesian: x = r cos a, y = r sin a. Example: r = 2 at a =
                             ' π/2 gives (0, 2).
-                            CurrentXvalue = CSng(CDbl(ox) * Math.Cos(StepSizeDecimal) * ConversionFactorX + OffsetValueX)
-                            CurrentYvalue = CSng(-CDbl(ox) * Math.Sin(StepSizeDecimal) * ConversionFactorY + OffsetValueY)
+                            CurrentXvalue = CSng(CDbl(ox) * Math.Cos(radX) * ConversionFactorX + OffsetValueX)
+                            CurrentYvalue = CSng(-CDbl(ox) * Math.Sin(radX) * ConversionFactorY + OffsetValueY)
                             If CurrentYvalue >= e.MarginBounds.Top AndAlso CurrentYvalue <= e.MarginBounds.Top + e.MarginBounds.Height Then
                                 If CurrentXvalue >= e.MarginBounds.Left AndAlso CurrentXvalue <= e.MarginBounds.Left + e.MarginBounds.Width Then
                                     If FirstTime Then
@@ -210,15 +209,15 @@ Partial Public Class MainForm
                             ' the footer list are not drawn.
                             Exit Sub
                         End If
-                        For StepSize2 = XaxisPlotRange1 To XaxisPlotRange2 Step StepSizeValue
-                            osx = Xreplace(expr1, "t"c, Math.Round(StepSize2, 5).ToString) 'X value
+                        For radT = XaxisPlotRange1 To XaxisPlotRange2 Step StepSizeValue
+                            osx = Xreplace(expr1, "t"c, Math.Round(radT, 5).ToString) 'X value
                             oox = EvaluateExpression.EvaluateExpression3(osx, Graphing, RadianFlag)
                             ' The Y part is evaluated only when the X part produced a value.
                             If oox.StartsWith("?") Or oox = "NaN" Or oox = String.Empty Then
                                 FirstTime = True
                                 Continue For
                             End If
-                            sx = Xreplace(expr2, "t"c, Math.Round(StepSize2, 5).ToString) 'Y value
+                            sx = Xreplace(expr2, "t"c, Math.Round(radT, 5).ToString) 'Y value
                             ox = EvaluateExpression.EvaluateExpression3(sx, Graphing, RadianFlag)
                             If ox.StartsWith("?") Or ox = "NaN" Or ox = String.Empty Then
                                 FirstTime = True
@@ -294,16 +293,16 @@ Partial Public Class MainForm
         Dim ConversionFactorX As Single = Convert.ToSingle(e.MarginBounds.Width / (XaxisPlotRange2 - XaxisPlotRange1))
         Dim ConversionFactorY As Single = Convert.ToSingle(e.MarginBounds.Height / (YaxisPlotRange2 - YaxisPlotRange1))
 
-        Dim PrintAppearanceX2, PrintAppearanceY2, r, rr As Single
+        Dim OffsetValueX, OffsetValueY As Single
         Dim PrintAppearanceTopy, PrintAppearanceLeftx, PrintAppearanceRightx, PrintAppearanceBottomy As Integer
-        Dim first, first2 As Single
-        Dim SecondPrintValueX As Single
-        Dim SecondPrintValueY As Decimal
+        Dim XtickValue, XlabelValue As Single
+        Dim LabelPageY As Single
+        Dim YlabelValue As Decimal
 
         'Calculating Grid
 
-        PrintAppearanceX2 = Convert.ToSingle((-(e.MarginBounds.Width * XaxisPlotRange1) / (XaxisPlotRange2 - XaxisPlotRange1)) + e.MarginBounds.Left)  'offsetvalue x
-        PrintAppearanceY2 = Convert.ToSingle(((e.MarginBounds.Height * YaxisPlotRange2) / (YaxisPlotRange2 - YaxisPlotRange1)) + e.MarginBounds.Top) 'OffsetValue Y
+        OffsetValueX = Convert.ToSingle((-(e.MarginBounds.Width * XaxisPlotRange1) / (XaxisPlotRange2 - XaxisPlotRange1)) + e.MarginBounds.Left)
+        OffsetValueY = Convert.ToSingle(((e.MarginBounds.Height * YaxisPlotRange2) / (YaxisPlotRange2 - YaxisPlotRange1)) + e.MarginBounds.Top)
         'Draw Border
         e.Graphics.DrawRectangle(Pens.Black, e.MarginBounds)   'this draws a rectangle around the print image zone
         e.Graphics.DrawRectangle(Pens.Gray, e.PageBounds)       'draws rectangle of border of the page
@@ -315,7 +314,7 @@ Partial Public Class MainForm
             ' Gridlines use the label step, not the tick step, so each number label sits on a
             ' gridline.
             For CONTINUOUSxGridlines As Single = XaxisPlotRange1 To XaxisPlotRange2 Step XLabelTickStepSize
-                Dim CONTINUOUSX As Integer = CInt((CONTINUOUSxGridlines * ConversionFactorX + PrintAppearanceX2))
+                Dim CONTINUOUSX As Integer = CInt((CONTINUOUSxGridlines * ConversionFactorX + OffsetValueX))
                 If CONTINUOUSX >= e.MarginBounds.Left And CONTINUOUSX <= e.MarginBounds.Width + e.MarginBounds.Left Then
                     g.DrawLine(Pens.DarkTurquoise, CONTINUOUSX, GridLabelY, CONTINUOUSX, GridLabelX)
                 End If
@@ -323,7 +322,7 @@ Partial Public Class MainForm
             GridLabelX = e.MarginBounds.Left
             GridLabelY = e.MarginBounds.Width + e.MarginBounds.Left
             For CONTINUOUSyGridLines As Decimal = YaxisPlotRange1 To YaxisPlotRange2 Step YLabelTickStepSize
-                CONTINUOUSy = CInt(PrintAppearanceY2 - CONTINUOUSyGridLines * ConversionFactorY)
+                CONTINUOUSy = CInt(OffsetValueY - CONTINUOUSyGridLines * ConversionFactorY)
                 If CONTINUOUSy >= e.MarginBounds.Top And CONTINUOUSy <= e.MarginBounds.Height + e.MarginBounds.Top Then
                     g.DrawLine(Pens.DarkTurquoise, GridLabelX, CONTINUOUSy, GridLabelY, CONTINUOUSy)
                 End If
@@ -334,14 +333,14 @@ Partial Public Class MainForm
 
         GridLabelX = e.MarginBounds.Left                     'x start
         GridLabelY = e.MarginBounds.Width + e.MarginBounds.Left
-        PrintAppearanceTopy = CInt(PrintAppearanceY2)
+        PrintAppearanceTopy = CInt(OffsetValueY)
         PrintAppearanceBottomy = PrintAppearanceTopy
         g.DrawLine(YLinePen, GridLabelX, PrintAppearanceTopy, GridLabelY, PrintAppearanceBottomy)        'main x-axis
         'thicken line
         g.DrawLine(YLinePen, GridLabelX, PrintAppearanceTopy + 1, GridLabelY, PrintAppearanceBottomy + 1)
 
         'Drawing Y-axis
-        PrintAppearanceLeftx = CInt(PrintAppearanceX2)
+        PrintAppearanceLeftx = CInt(OffsetValueX)
         PrintAppearanceRightx = PrintAppearanceLeftx
         PrintAppearanceTopy = e.MarginBounds.Top
         PrintAppearanceBottomy = e.MarginBounds.Height + e.MarginBounds.Top
@@ -350,11 +349,11 @@ Partial Public Class MainForm
         g.DrawLine(YLinePen, PrintAppearanceLeftx + 1, PrintAppearanceTopy, PrintAppearanceRightx + 1, 
            PrintAppearanceBottomy)
 
-        GridLabelY = CInt(PrintAppearanceY2)
+        GridLabelY = CInt(OffsetValueY)
         spaceCount = 0
 
-        For first = XaxisPlotRange1 To XaxisPlotRange2 Step XtickStepSize
-            PrintAppearanceLeftx = CInt((first * ConversionFactorX + PrintAppearanceX2))    'x position to mark on x-axis
+        For XtickValue = XaxisPlotRange1 To XaxisPlotRange2 Step XtickStepSize
+            PrintAppearanceLeftx = CInt((XtickValue * ConversionFactorX + OffsetValueX))    'x position to mark on x-axis
             Const PatternsizeX As Decimal = 10
             If PrintAppearanceLeftx >= e.MarginBounds.Left And PrintAppearanceLeftx <= e.MarginBounds.Width + e.MarginBounds.Left Then
                 ' Tick size follows the count of visible ticks, not the tick value: every 10th is
@@ -373,13 +372,13 @@ Partial Public Class MainForm
             End If
         Next
         ' GridLabelY now holds the page X of the Y axis.
-        GridLabelY = CInt(PrintAppearanceX2)
+        GridLabelY = CInt(OffsetValueX)
         spaceCount = 0
         For CONTINUOUSyGridLines As Decimal = YaxisPlotRange1 To YaxisPlotRange2 Step YtickStepSize
-            CONTINUOUSy = CInt(PrintAppearanceY2 - CONTINUOUSyGridLines * ConversionFactorY)
+            CONTINUOUSy = CInt(OffsetValueY - CONTINUOUSyGridLines * ConversionFactorY)
             If CONTINUOUSy >= e.MarginBounds.Top And CONTINUOUSy <= e.MarginBounds.Height + e.MarginBounds.Top Then
                 Const Patternsizey As Decimal = 10
-                ' Same tick pattern as the X axis, counted from the first visible Y tick.
+                ' Same tick pattern as the X axis, counted from the XtickValue visible Y tick.
                 If spaceCount Mod Patternsizey = 0 Then       'TICK SIZE
                     g.DrawLine(YLinePen, GridLabelY - 4, CInt(CONTINUOUSy), GridLabelY + 4, CInt(CONTINUOUSy))      'Bigger Tick
                 ElseIf spaceCount Mod (Patternsizey / 2) = 0 Then            'halfsize
@@ -391,17 +390,15 @@ Partial Public Class MainForm
             End If
         Next
 
-        GridLabelY = CInt(PrintAppearanceY2)                         'y position to mark on x-axis
-        rr = Convert.ToSingle(XaxisPlotRange1)
-        r = Convert.ToSingle(XaxisPlotRange2)
-        For first2 = rr To r Step XLabelTickStepSize
-            PrintAppearanceLeftx = CInt((first2 * ConversionFactorX + PrintAppearanceX2))    'x position to mark on x-axis
+        GridLabelY = CInt(OffsetValueY)                         'y position to mark on x-axis
+        For XlabelValue = XaxisPlotRange1 To XaxisPlotRange2 Step XLabelTickStepSize
+            PrintAppearanceLeftx = CInt((XlabelValue * ConversionFactorX + OffsetValueX))    'x position to mark on x-axis
             If PrintAppearanceLeftx >= e.MarginBounds.Left And PrintAppearanceLeftx <= e.MarginBounds.Width + 
                 e.MarginBounds.Left Then
-                sNumberToPrint = first2.ToString                                            'pos number to string
+                sNumberToPrint = XlabelValue.ToString                                            'pos number to string
                 ' Zero is not labelled because the axes cross there. The small tolerance absorbs
                 ' Single rounding in the loop.
-                If Math.Abs(first2) > 0.00001 Then
+                If Math.Abs(XlabelValue) > 0.00001 Then
                     ' Shifted left 5 and placed 3 below the X axis.
                     g.DrawString(sNumberToPrint, Gridfont, numBrush, CInt(PrintAppearanceLeftx - GridStepx), 
                         GridLabelY + 3)
@@ -409,17 +406,16 @@ Partial Public Class MainForm
             End If
         Next
 
-        PrintAppearanceLeftx = CInt(PrintAppearanceX2)      'X label variable moved to get new Xaxix
-        For SecondPrintValueY = YaxisPlotRange1 To YaxisPlotRange2 Step YLabelTickStepSize  'per unit on result
-            ' Despite its name, SecondPrintValueX holds the page Y of this label.
-            SecondPrintValueX = CInt(PrintAppearanceY2 - SecondPrintValueY * ConversionFactorY)
-            If SecondPrintValueX >= e.MarginBounds.Top And SecondPrintValueX <= e.MarginBounds.Height + 
+        PrintAppearanceLeftx = CInt(OffsetValueX)      'X label variable moved to get new Xaxix
+        For YlabelValue = YaxisPlotRange1 To YaxisPlotRange2 Step YLabelTickStepSize  'per unit on result
+            LabelPageY = CInt(OffsetValueY - YlabelValue * ConversionFactorY)
+            If LabelPageY >= e.MarginBounds.Top And LabelPageY <= e.MarginBounds.Height + 
                 e.MarginBounds.Top Then        'if within print margin then print
-                sNumberToPrint = SecondPrintValueY.ToString                               'sets text to print
-                If Math.Abs(SecondPrintValueY) > 0.00001 Then
+                sNumberToPrint = YlabelValue.ToString                               'sets text to print
+                If Math.Abs(YlabelValue) > 0.00001 Then
                     ' Labels sit 3 right of the Y axis and 7 above their gridline.
                     g.DrawString(sNumberToPrint, Gridfont, numBrush, CInt(PrintAppearanceLeftx + 3), 
-                        CInt(SecondPrintValueX - GridStepy - 2))        'whats printed
+                        CInt(LabelPageY - GridStepy - 2))        'whats printed
                 End If
             End If
         Next
@@ -466,7 +462,7 @@ Partial Public Class MainForm
         Dim FunctionValueTxt As String
         Dim position As Integer
         Dim functionProperty As String
-        Dim SampleSpaccing As String
+        Dim SampleText As String
         Dim SampleFunctions() As String
         Dim i As Integer
         Dim Fileread() As String
@@ -476,8 +472,8 @@ Partial Public Class MainForm
         ' With an empty or missing file name, the built-in sample functions are used instead.
         If filename.Length = 0 Or Not System.IO.File.Exists(filename) Then  'if no function file then read sample function into the list
             Me.Text = "Function Plotter - Using Sample Functions"
-            SampleSpaccing = My.Resources.SampleFunctions
-            SampleFunctions = Split(SampleSpaccing, vbCrLf)
+            SampleText = My.Resources.SampleFunctions
+            SampleFunctions = Split(SampleText, vbCrLf)
 
             For i = 0 To SampleFunctions.Count - 1
                 LineRead.Add(SampleFunctions(i))

@@ -19,13 +19,6 @@ Partial Public Class MainForm
 	''' </summary>
 	Dim FunctionValue As String
 	''' <summary>
-	''' Both start at 0 and are plain Integers, so any value is accepted here; a value outside the
-	''' range the reading code expects is not caught at this point.
-	''' </summary>
-	Dim PenDashStyle As Integer = 0
-	Dim PenColor As Integer = 0
-
-	''' <summary>
 	''' Starts as an empty string rather than Nothing, so it can be compared or concatenated before
 	''' any text box has taken focus.
 	''' </summary>
@@ -46,20 +39,6 @@ Partial Public Class MainForm
 	''' or compared. The initial value AntiAlias applies until code assigns another mode.
 	''' </summary>
 	Dim SmoothingMode As Drawing2D.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
-
-#Region "Form1"
-
-#Region "Form Load"
-
-    ''' <summary>
-    ''' Starts at 0 for each new form; the surrounding regions only group code in the editor and do
-    ''' not change its scope.
-    ''' </summary>
-    Private xcounter As Integer = 0
-
-#End Region
-
-#End Region
 
     ''' <summary>
     ''' InitializeComponent creates every WithEvents control below and wires their Handles clauses;

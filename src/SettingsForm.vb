@@ -4,7 +4,7 @@ Public Class SettingsForm
     ''' Takes a snapshot of the incoming values so Cancel can undo anything Apply has already pushed
     ''' into the shared settings and the main form.
     ''' </summary>
-    Private Sub PropertiesForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SettingsForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Must run before the colour indexes are set at the end of Load, because getColorIndex
         ' searches these items.
         fillComboBoxes()
@@ -231,8 +231,8 @@ Public Class SettingsForm
 
     Private Sub ColorPanel_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ColorPanel.Paint
         Dim graph As Graphics = ColorPanel.CreateGraphics()
-        Dim haftWidth As Integer = ColorPanel.Width / 2
-        Dim haftHeight As Integer = ColorPanel.Height / 2
+        Dim halfWidth As Integer = ColorPanel.Width / 2
+        Dim halfHeight As Integer = ColorPanel.Height / 2
         Dim Xaxisstep As Single = 0
         Dim Yaxisstep As Single = ColorPanel.Height / 2
         ' The preview shows the chosen colour before Apply. The main panel's BackColor changes
@@ -249,10 +249,10 @@ Public Class SettingsForm
         graph.DrawRectangle(Pens.Black, New Rectangle(0, 0, ColorPanel.Width, ColorPanel.Height))
 
         'draw x-axis line
-        graph.DrawLine(GridPen, 5, haftHeight, ColorPanel.Width - 10, haftHeight)
+        graph.DrawLine(GridPen, 5, halfHeight, ColorPanel.Width - 10, halfHeight)
 
         'draw y-axis line
-        graph.DrawLine(GridPen, haftWidth, 5, haftWidth, ColorPanel.Height - 10)
+        graph.DrawLine(GridPen, halfWidth, 5, halfWidth, ColorPanel.Height - 10)
         GridPen.Dispose()
         graph.Dispose()
 

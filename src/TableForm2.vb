@@ -356,9 +356,9 @@ Public Class TableForm2
     End Sub
 
     Private Sub ClipboardExportButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClipboardExportButton.Click
-        Dim dummy As String = CreateData()
-        If dummy <> String.Empty Then   ' at least one data pair exists
-            Clipboard.SetText(dummy)
+        Dim myDataToExport As String = CreateData()
+        If myDataToExport <> String.Empty Then   ' at least one data pair exists
+            Clipboard.SetText(myDataToExport)
             AnyErrors("Done exporting to clipboard.")
         End If
     End Sub
