@@ -614,34 +614,34 @@ Module FunctionPlotterGlobals
             'Creates & saves changes to ini file where each variable is stored seperately
             Dim iniStrings As String
             'Into a string and then stored it in ini file in one write instead of multiple writes
-            iniStrings = ("file=" & FunctionsFileName & Chr(13) & Chr(10))
+            iniStrings = ("file=" & FunctionsFileName & vbCrLf)
             ' Name is the known-colour name for named colours, but the hex ARGB text for colours
             ' made with FromArgb, such as the default background.
-            iniStrings = iniStrings & ("BackGroundColor=" & GraphBackColor.Name & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("Axis-LineColor=" & GraphAxisColor.Name & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("StepSize=" & StepSizeValue.ToString(Globalization.CultureInfo.InvariantCulture) & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("X-axisTickStepSize=" & XtickStepSize.ToString(Globalization.CultureInfo.InvariantCulture) & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("X-axisLabelStepSize=" & XLabelTickStepSize.ToString(Globalization.CultureInfo.InvariantCulture) & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("X-axisPlotRangeMin=" & XaxisPlotRange1.ToString(Globalization.CultureInfo.InvariantCulture) & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("X-axisPlotRangeMax=" & XaxisPlotRange2.ToString(Globalization.CultureInfo.InvariantCulture) & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("Y-axisTickStepSize=" & YtickStepSize.ToString(Globalization.CultureInfo.InvariantCulture) & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("Y-axisLabelStepSize=" & YLabelTickStepSize.ToString(Globalization.CultureInfo.InvariantCulture) & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("Y-axisPlotRangeMin=" & YaxisPlotRange1.ToString(Globalization.CultureInfo.InvariantCulture) & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("Y-axisPlotRangeMax=" & YaxisPlotRange2.ToString(Globalization.CultureInfo.InvariantCulture) & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("SameXYscale=" & SameXYscale.ToString & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("DrawGrid=" & DrawGridLines.ToString & Chr(13) & Chr(10))
-            iniStrings = iniStrings & ("DisplayDivisionByZeroError=" & DisplayDivisionByZeroError.ToString & Chr(13) & Chr(10))
+            iniStrings = iniStrings & ("BackGroundColor=" & GraphBackColor.Name & vbCrLf)
+            iniStrings = iniStrings & ("Axis-LineColor=" & GraphAxisColor.Name & vbCrLf)
+            iniStrings = iniStrings & ("StepSize=" & StepSizeValue.ToString(Globalization.CultureInfo.InvariantCulture) & vbCrLf)
+            iniStrings = iniStrings & ("X-axisTickStepSize=" & XtickStepSize.ToString(Globalization.CultureInfo.InvariantCulture) & vbCrLf)
+            iniStrings = iniStrings & ("X-axisLabelStepSize=" & XLabelTickStepSize.ToString(Globalization.CultureInfo.InvariantCulture) & vbCrLf)
+            iniStrings = iniStrings & ("X-axisPlotRangeMin=" & XaxisPlotRange1.ToString(Globalization.CultureInfo.InvariantCulture) & vbCrLf)
+            iniStrings = iniStrings & ("X-axisPlotRangeMax=" & XaxisPlotRange2.ToString(Globalization.CultureInfo.InvariantCulture) & vbCrLf)
+            iniStrings = iniStrings & ("Y-axisTickStepSize=" & YtickStepSize.ToString(Globalization.CultureInfo.InvariantCulture) & vbCrLf)
+            iniStrings = iniStrings & ("Y-axisLabelStepSize=" & YLabelTickStepSize.ToString(Globalization.CultureInfo.InvariantCulture) & vbCrLf)
+            iniStrings = iniStrings & ("Y-axisPlotRangeMin=" & YaxisPlotRange1.ToString(Globalization.CultureInfo.InvariantCulture) & vbCrLf)
+            iniStrings = iniStrings & ("Y-axisPlotRangeMax=" & YaxisPlotRange2.ToString(Globalization.CultureInfo.InvariantCulture) & vbCrLf)
+            iniStrings = iniStrings & ("SameXYscale=" & SameXYscale.ToString & vbCrLf)
+            iniStrings = iniStrings & ("DrawGrid=" & DrawGridLines.ToString & vbCrLf)
+            iniStrings = iniStrings & ("DisplayDivisionByZeroError=" & DisplayDivisionByZeroError.ToString & vbCrLf)
             ' The one-click menu item is saved as mode 1, anything else as 2. The plot mode is
             ' saved as 1 for one at a time and otherwise 0.
             If MainForm.Use1ClickToolStripMenuItem.Checked = True Then
-                iniStrings = iniStrings & ("FunctionSelectMode=1" & Chr(13) & Chr(10))
+                iniStrings = iniStrings & ("FunctionSelectMode=1" & vbCrLf)
             Else
-                iniStrings = iniStrings & ("FunctionSelectMode=2" & Chr(13) & Chr(10))
+                iniStrings = iniStrings & ("FunctionSelectMode=2" & vbCrLf)
             End If
             If MainForm.PlotOneAtaTimeToolStripMenuItem.Checked Then
-                iniStrings = iniStrings & ("FunctionPlotMode=1" & Chr(13) & Chr(10))
+                iniStrings = iniStrings & ("FunctionPlotMode=1" & vbCrLf)
             Else
-                iniStrings = iniStrings & ("FunctionPlotMode=0" & Chr(13) & Chr(10))
+                iniStrings = iniStrings & ("FunctionPlotMode=0" & vbCrLf)
             End If
             ' Write all strings and save into a file
             IO.File.WriteAllText(IniFileName, iniStrings)

@@ -97,7 +97,7 @@ Partial Public Class MainForm
                                 FirstTime = True
                                 Continue For
                             End If
-                            CurrentXvalue = CSng(Convert.ToSingle(decimalX) * ConversionFactorX + OffsetValueX)
+                            CurrentXvalue = Convert.ToSingle(decimalX) * ConversionFactorX + OffsetValueX
                             CurrentYvalue = CSng(-Val(ox) * ConversionFactorY + OffsetValueY)
                             ' Points outside the margin are neither drawn nor stored as the
                             ' previous point. OutsideMargin keeps the next point inside from being
@@ -380,11 +380,11 @@ Partial Public Class MainForm
                 Const Patternsizey As Decimal = 10
                 ' Same tick pattern as the X axis, counted from the XtickValue visible Y tick.
                 If spaceCount Mod Patternsizey = 0 Then       'TICK SIZE
-                    g.DrawLine(YLinePen, GridLabelY - 4, CInt(CONTINUOUSy), GridLabelY + 4, CInt(CONTINUOUSy))      'Bigger Tick
+                    g.DrawLine(YLinePen, GridLabelY - 4, CONTINUOUSy, GridLabelY + 4, CONTINUOUSy)      'Bigger Tick
                 ElseIf spaceCount Mod (Patternsizey / 2) = 0 Then            'halfsize
-                    g.DrawLine(YLinePen, GridLabelY - 3, CInt(CONTINUOUSy), GridLabelY + 3, CInt(CONTINUOUSy))    'med halfsize
+                    g.DrawLine(YLinePen, GridLabelY - 3, CONTINUOUSy, GridLabelY + 3, CONTINUOUSy)    'med halfsize
                 Else
-                    g.DrawLine(YLinePen, GridLabelY - 2, CInt(CONTINUOUSy), GridLabelY + 2, CInt(CONTINUOUSy))    'small tick
+                    g.DrawLine(YLinePen, GridLabelY - 2, CONTINUOUSy, GridLabelY + 2, CONTINUOUSy)    'small tick
                 End If
                 spaceCount += 1
             End If
@@ -400,7 +400,7 @@ Partial Public Class MainForm
                 ' Single rounding in the loop.
                 If Math.Abs(XlabelValue) > 0.00001 Then
                     ' Shifted left 5 and placed 3 below the X axis.
-                    g.DrawString(sNumberToPrint, Gridfont, numBrush, CInt(PrintAppearanceLeftx - GridStepx), 
+                    g.DrawString(sNumberToPrint, Gridfont, numBrush, PrintAppearanceLeftx - GridStepx, 
                         GridLabelY + 3)
                 End If
             End If
@@ -414,7 +414,7 @@ Partial Public Class MainForm
                 sNumberToPrint = YlabelValue.ToString                               'sets text to print
                 If Math.Abs(YlabelValue) > 0.00001 Then
                     ' Labels sit 3 right of the Y axis and 7 above their gridline.
-                    g.DrawString(sNumberToPrint, Gridfont, numBrush, CInt(PrintAppearanceLeftx + 3), 
+                    g.DrawString(sNumberToPrint, Gridfont, numBrush, PrintAppearanceLeftx + 3, 
                         CInt(LabelPageY - GridStepy - 2))        'whats printed
                 End If
             End If

@@ -156,7 +156,7 @@ Public Class TableForm2
             ' are raised to 0.01, so the loops always count upward and a From above To gives no
             ' rows.
             Dim stepVal As Decimal = CDec(Val(StepTextBox.Text))
-            If CDbl(stepVal) < 0.01 Then
+            If stepVal < 0.01 Then
                 stepVal = 0.01D
             End If
 
