@@ -8,29 +8,10 @@ Imports System.Drawing.Drawing2D
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-	''' <summary>
-	''' Dim at class level makes these fields Private to the form, and each form instance has its
-	''' own copy.
-	''' </summary>
 	Dim SaveAsFlag As Boolean = False
-	''' <summary>
-	''' Starts as Nothing, not an empty string; String methods called on it fail until it is
-	''' assigned, although the VB = "" comparison treats Nothing as equal to "".
-	''' </summary>
 	Dim FunctionValue As String
-	''' <summary>
-	''' Starts as an empty string rather than Nothing, so it can be compared or concatenated before
-	''' any text box has taken focus.
-	''' </summary>
 	Dim TextBoxWithFocus As String = ""
-	''' <summary>
-	''' Starts at 0 for each new form.
-	''' </summary>
 	Dim controlCount As Integer = 0
-	''' <summary>
-	''' Field initializers run before the body of New, so this instance exists before
-	''' InitializeComponent, and there is only one until the field is reassigned.
-	''' </summary>
 	Dim NewLabel As New RichLabel
 
 	''' <summary>
@@ -40,11 +21,6 @@ Partial Public Class MainForm
 	''' </summary>
 	Dim SmoothingMode As Drawing2D.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
 
-    ''' <summary>
-    ''' InitializeComponent creates every WithEvents control below and wires their Handles clauses;
-    ''' until it returns, those fields are Nothing, so any setup that reads or changes controls must
-    ''' come after this call.
-    ''' </summary>
     Public Sub New()
         InitializeComponent()
     End Sub
@@ -52,12 +28,7 @@ Partial Public Class MainForm
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        ' The Finally makes sure MyBase.Dispose runs even if disposing the component container
-        ' throws, so the form's own handle and child controls are still released.
         Try
-            ' When disposing is False the call comes from the finalizer, and managed objects must
-            ' not be touched. The container is also Nothing when the designer added no components
-            ' that need it.
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
@@ -69,11 +40,6 @@ Partial Public Class MainForm
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    ''' <summary>
-    ''' Declaring the controls WithEvents means that assigning a new object to one of these fields
-    ''' detaches its Handles procedures from the old object and attaches them to the new one.
-    ''' Setting a field to Nothing stops its events from reaching this form.
-    ''' </summary>
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
 
     Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -1,5 +1,5 @@
 ''' <summary>
-''' One short test a job of the program, driven through its own main window.
+''' One short test for each thing the program does, driven through its own main window.
 ''' </summary>
 Public Class JobTests
 

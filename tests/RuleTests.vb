@@ -1,5 +1,5 @@
 ''' <summary>
-''' The rules the jobs rest on: the evaluator, the expression rewriting, the ini and .graph files,
+''' The rules the program rests on: the evaluator, the expression rewriting, the ini and .graph files,
 ''' the Settings dialog's checks and the data table's checks.
 ''' </summary>
 Public Class RuleTests
