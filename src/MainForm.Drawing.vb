@@ -3,9 +3,6 @@ Imports System.Drawing.Drawing2D
 
 Partial Public Class MainForm
 
-    'Flag to let program know whether to invoke Save or SaveAs dialog.
-    'String to hold selected function. (use ByRef)
-
     Private Sub PanelDraw_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PanelDraw.MouseMove
         'Put current x and y coordinates on status bar when going into draw area.
         'Convert pixel coordinates to x and y values based on current x and y scales.
@@ -482,7 +479,4 @@ Partial Public Class MainForm
         End If
 
     End Sub
-#Region " Toolstrip controls "
-#End Region
-
 End Class

@@ -8,7 +8,9 @@ Imports System.Drawing.Drawing2D
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
+	'Flag to let program know whether to invoke Save or SaveAs dialog.
 	Dim SaveAsFlag As Boolean = False
+	'String to hold selected function. (use ByRef)
 	Dim FunctionValue As String
 	Dim TextBoxWithFocus As String = ""
 	Dim controlCount As Integer = 0
