@@ -378,7 +378,7 @@ Partial Public Class MainForm
             CONTINUOUSy = CInt(OffsetValueY - CONTINUOUSyGridLines * ConversionFactorY)
             If CONTINUOUSy >= e.MarginBounds.Top And CONTINUOUSy <= e.MarginBounds.Height + e.MarginBounds.Top Then
                 Const Patternsizey As Decimal = 10
-                ' Same tick pattern as the X axis, counted from the XtickValue visible Y tick.
+                ' Same tick pattern as the X axis, counted from the first visible Y tick.
                 If spaceCount Mod Patternsizey = 0 Then       'TICK SIZE
                     g.DrawLine(YLinePen, GridLabelY - 4, CONTINUOUSy, GridLabelY + 4, CONTINUOUSy)      'Bigger Tick
                 ElseIf spaceCount Mod (Patternsizey / 2) = 0 Then            'halfsize
